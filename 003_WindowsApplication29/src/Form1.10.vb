@@ -10,7 +10,6 @@ Imports System.ServiceProcess.ServiceBase
 Imports System.Data.OleDb
 Imports System.Data.SqlTypes
 Imports System.Web.Mail
-Imports System.Drawing.SystemIcons
 Imports Microsoft.Win32
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -9,11 +9,6 @@ Imports System.Configuration.Install
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Strings are marshalled in the system ANSI code page, so path characters outside it may not
-    ''' survive the call.
-    ''' </summary>
-    Private Declare Ansi Function OSfCreateShellLink Lib "vb6stkit.dll" Alias "fCreateShellLink" (ByVal lpstrFolderName As String, ByVal lpstrLinkName As String, ByVal lpstrLinkPath As String, ByVal lpstrLinkArguments As String, ByVal fPrivate As Integer, ByVal sParent As String) As Integer
 
 #Region " Windows Form Designer generated code "
 
