@@ -10,7 +10,7 @@ namespace RefEdit {
         /// kind counts toward the single shared registration. The container comes from the
         /// constructor, and the connection point is looked up from it only when first needed.
         /// </summary>
-        private System.Runtime.InteropServices.UCOMIConnectionPointContainer m_ConnectionPointContainer;
+        private System.Runtime.InteropServices.ComTypes.IConnectionPointContainer m_ConnectionPointContainer;
         
         /// <summary>
         /// Holds one sink helper per added handler, in the order added. It is null until the first
@@ -22,7 +22,7 @@ namespace RefEdit {
         /// A null value means no handler is registered. Each add checks it to decide whether to run
         /// Init, so it must be reset to null whenever the last helper goes.
         /// </summary>
-        private System.Runtime.InteropServices.UCOMIConnectionPoint m_ConnectionPoint;
+        private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
         
         /// <summary>
         /// Runs lazily, under the caller's lock, on the first add or the first add after everything
@@ -30,7 +30,7 @@ namespace RefEdit {
         /// while helpers are still registered would lose their cookies.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.UCOMIConnectionPoint tmp0 = null;
+            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp0 = null;
             System.Guid tmp1;
             // The Guid(byte[]) constructor requires exactly 16 bytes. Changing any byte changes
             // which connection point is looked up.
@@ -54,7 +54,7 @@ namespace RefEdit {
             tmp1 = new System.Guid(tmp2);
             // The result is passed back through an out parameter. The cast below only retypes it.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmp1, out tmp0);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(tmp0));
+            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tmp0));
             // A fresh list is created here rather than cleared, because the last removal sets the
             // field to null.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -129,7 +129,7 @@ namespace RefEdit {
                                 // Releasing the connection point and nulling both fields returns
                                 // the provider to its initial state. The next add then runs Init
                                 // again.
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -186,7 +186,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -241,7 +241,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -296,7 +296,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -351,7 +351,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -406,7 +406,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -461,7 +461,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -516,7 +516,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -571,7 +571,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -626,7 +626,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -681,7 +681,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -736,7 +736,7 @@ namespace RefEdit {
                             if ((tmp0 > 1)) {
                             }
                             else {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                                if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -758,11 +758,28 @@ namespace RefEdit {
         /// connection point is looked up until the first add.
         /// </summary>
         public RefEvents_EventProvider(object container) {
-            this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.UCOMIConnectionPointContainer)(container));
+            this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
         }
         
+        /// <summary>
+        /// Unadvises every sink still registered and releases the connection point, as the last
+        /// remove does.
+        /// </summary>
         public void Dispose() {
-            this.Finalize();
+            System.Threading.Monitor.Enter(this);
+            try {
+                if ((this.m_ConnectionPoint != null)) {
+                    foreach (RefEvents_SinkHelper tmp0 in this.m_aEventSinkHelpers) {
+                        this.m_ConnectionPoint.Unadvise(tmp0.m_dwCookie);
+                    }
+                    if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                    this.m_ConnectionPoint = null;
+                    this.m_aEventSinkHelpers = null;
+                }
+            }
+            finally {
+                System.Threading.Monitor.Exit(this);
+            }
             System.GC.SuppressFinalize(this);
         }
     }

@@ -87,43 +87,43 @@ namespace RefEdit
     /// Each delegate mirrors one RefEvents method parameter for parameter, including ref and
     /// marshalling attributes; a mismatch breaks the event bridge between COM and .NET handlers.
     /// </summary>
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_BeforeDragOverEventHandler([In, Out] ref bool Cancel, [In, MarshalAs(UnmanagedType.Interface)] DataObject Data, [In, ComAliasName("stdole.OLE_XPOS_CONTAINER")] float x, [In, ComAliasName("stdole.OLE_YPOS_CONTAINER")] float y, [In] fmDragState DragState, [In, Out] ref fmDropEffect Effect, [In] short Shift);
 
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_BeforeDropOrPasteEventHandler([In, Out] ref bool Cancel, [In] fmAction Action, [In, MarshalAs(UnmanagedType.Interface)] DataObject Data, [In, ComAliasName("stdole.OLE_XPOS_CONTAINER")] float x, [In, ComAliasName("stdole.OLE_YPOS_CONTAINER")] float y, [In, Out] ref fmDropEffect Effect, [In] short Shift);
 
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_ChangeEventHandler();
 
-    [TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void RefEvents_DblClickEventHandler([In, Out] ref bool Cancel);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void RefEvents_DropButtonClickEventHandler();
 
     /// <summary>
     /// Keep Description and CancelDisplay as ref here too, or the handler's changes are not passed
     /// back to the control.
     /// </summary>
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_ErrorEventHandler([In] short Number, [In, Out, MarshalAs(UnmanagedType.BStr)] ref string Description, [In] int SCode, [In, MarshalAs(UnmanagedType.BStr)] string Source, [In, MarshalAs(UnmanagedType.BStr)] string HelpFile, [In] int HelpContext, [In, Out] ref bool CancelDisplay);
 
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_KeyDownEventHandler([In, Out] ref short KeyCode, [In] short Shift);
 
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_KeyPressEventHandler([In, Out] ref short KeyAscii);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void RefEvents_KeyUpEventHandler([In, Out] ref short KeyCode, [In] short Shift);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void RefEvents_MouseDownEventHandler([In] short Button, [In] short Shift, [In, ComAliasName("stdole.OLE_XPOS_CONTAINER")] float x, [In, ComAliasName("stdole.OLE_YPOS_CONTAINER")] float y);
 
-    [ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
     public delegate void RefEvents_MouseMoveEventHandler([In] short Button, [In] short Shift, [In, ComAliasName("stdole.OLE_XPOS_CONTAINER")] float x, [In, ComAliasName("stdole.OLE_YPOS_CONTAINER")] float y);
 
-    [TypeLibType(TypeLibTypeFlags.FHidden), ComVisible(false)]
+    [ComVisible(false)]
     public delegate void RefEvents_MouseUpEventHandler([In] short Button, [In] short Shift, [In, ComAliasName("stdole.OLE_XPOS_CONTAINER")] float x, [In, ComAliasName("stdole.OLE_YPOS_CONTAINER")] float y);
 }
