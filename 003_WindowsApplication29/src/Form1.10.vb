@@ -706,7 +706,7 @@ Partial Public Class Form1
 
             ' The end marker is only added when the file reports content, so an unselected hive's
             ' file is never given one.
-            If ponfireg.Length > 0 Then ponswreg.Write("Tend////")
+            ponswreg.Flush() : If ponswreg.BaseStream.Length > 0 Then ponswreg.Write("Tend////")
 
 
             ' Close each writer inside the loop, since the next pass replaces ponswreg and

@@ -108,7 +108,7 @@ Partial Public Class Form1
             ProgressBar1.Value = j
             ProgressBar1.Update()
 
-            If ponfireg.Length > 0 Then ponswreg.Write("Tend////")
+            ponswreg.Flush() : If ponswreg.BaseStream.Length > 0 Then ponswreg.Write("Tend////")
 
             ponswreg.Close()
 

@@ -311,9 +311,9 @@ suite2:
 
                 ' The prefix only sets the starting type. An existing file or folder on disk
                 ' overrides it, and a missing path keeps it.
-                If Mid(re, 1, 4) = "fich" Then
+                If Mid(re, 1, 4) = "file" Then
                     item(2) = lng(174)
-                ElseIf Mid(re, 1, 4) = "doss" Then
+                ElseIf Mid(re, 1, 4) = "dir " Then
                     item(2) = lng(175)
                 Else
                     item(2) = "n/a"
@@ -431,7 +431,7 @@ suite2:
             CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State2", ites2)
         End If
         If CheckBox22.Checked Then scan2()
-        ' After an abort, execution still continues to the steps below.
+        ' After an abort, the state is rolled back and the run stops.
         If abort = True Then
             ites = 0
             ites2 = False
@@ -450,6 +450,7 @@ suite2:
             ProgressBar1.Value = 0
             ProgressBar2.Value = 0
             Button23.Enabled = True
+            Exit Sub
         End If
         If CheckBox18.Checked Then surveiller()
         ProgressBar2.Value = 90

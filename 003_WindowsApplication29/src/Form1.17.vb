@@ -687,7 +687,7 @@ Partial Public Class Form1
             ProgressBar1.Value = 0
 suiv:
         Next
-        Button27.Enabled = True
+        Button33.Enabled = True
     End Sub
 #End Region
 

@@ -639,7 +639,7 @@ Partial Public Class Form1
         CheckBox10.Checked = True
         CheckBox6.Checked = False
         CheckBox14.Checked = False
-        CheckBox14.Checked = False
+        CheckBox40.Checked = False
         CheckBox9.Checked = True
         CheckBox5.Checked = False
         CheckBox13.Checked = False

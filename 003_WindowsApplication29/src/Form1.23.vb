@@ -58,7 +58,7 @@ Partial Public Class Form1
     ''' Same inversion steps as inverse2, applied to CheckedListBox10. There is no visibility check,
     ''' so it runs even while the list is hidden.
     ''' </summary>
-    Private Sub inverse10()
+    Private Sub inverse10() Handles Button76.Click
         Dim i As Object, k = 0
         Dim n = CheckedListBox10.CheckedItems.Count - 1
         Dim isc = CheckedListBox10.Items.Count - 1
@@ -257,7 +257,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Checks every entry of CheckedListBox10 regardless of visibility.
     ''' </summary>
-    Private Sub tout10()
+    Private Sub tout10() Handles Button73.Click
         Dim ip As Object
         ip = CheckedListBox10.Items.Count - 1
         Dim i As Object
@@ -302,7 +302,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Unchecks every entry of CheckedListBox10 regardless of visibility.
     ''' </summary>
-    Private Sub detout10()
+    Private Sub detout10() Handles Button75.Click
         Dim i As Object
         Dim ir = CheckedListBox10.Items.Count - 1
         For i = 0 To ir
@@ -389,7 +389,7 @@ Partial Public Class Form1
             RichTextBox2.Clear()
         End If
     End Sub
-    Private Sub cl10()
+    Private Sub cl10() Handles Button74.Click
         ' Clearing Items also drops the check state of the removed entries.
         CheckedListBox10.Items.Clear()
     End Sub

@@ -36,151 +36,151 @@ Partial Public Class Form1
                 RemoveHandler watchfolder.Renamed, AddressOf logrename
             End If
             If w = 1 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder1.EnableRaisingEvents = False
                 RemoveHandler watchfolder1.Created, AddressOf logchange2
                 RemoveHandler watchfolder1.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder1.Renamed, AddressOf logrename
             End If
             If w = 2 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder2.EnableRaisingEvents = False
                 RemoveHandler watchfolder2.Created, AddressOf logchange2
                 RemoveHandler watchfolder2.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder2.Renamed, AddressOf logrename
             End If
             If w = 3 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder3.EnableRaisingEvents = False
                 RemoveHandler watchfolder3.Created, AddressOf logchange2
                 RemoveHandler watchfolder3.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder3.Renamed, AddressOf logrename
             End If
             If w = 4 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder4.EnableRaisingEvents = False
                 RemoveHandler watchfolder4.Created, AddressOf logchange2
                 RemoveHandler watchfolder4.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder4.Renamed, AddressOf logrename
             End If
             If w = 5 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder5.EnableRaisingEvents = False
                 RemoveHandler watchfolder5.Created, AddressOf logchange2
                 RemoveHandler watchfolder5.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder5.Renamed, AddressOf logrename
             End If
             If w = 6 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder6.EnableRaisingEvents = False
                 RemoveHandler watchfolder6.Created, AddressOf logchange2
                 RemoveHandler watchfolder6.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder6.Renamed, AddressOf logrename
             End If
             If w = 7 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder7.EnableRaisingEvents = False
                 RemoveHandler watchfolder7.Created, AddressOf logchange2
                 RemoveHandler watchfolder7.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder7.Renamed, AddressOf logrename
             End If
             If w = 8 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder8.EnableRaisingEvents = False
                 RemoveHandler watchfolder8.Created, AddressOf logchange2
                 RemoveHandler watchfolder8.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder8.Renamed, AddressOf logrename
             End If
             If w = 9 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder9.EnableRaisingEvents = False
                 RemoveHandler watchfolder9.Created, AddressOf logchange2
                 RemoveHandler watchfolder9.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder9.Renamed, AddressOf logrename
             End If
             If w = 10 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder10.EnableRaisingEvents = False
                 RemoveHandler watchfolder10.Created, AddressOf logchange2
                 RemoveHandler watchfolder10.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder10.Renamed, AddressOf logrename
             End If
             If w = 11 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder11.EnableRaisingEvents = False
                 RemoveHandler watchfolder11.Created, AddressOf logchange2
                 RemoveHandler watchfolder11.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder11.Renamed, AddressOf logrename
             End If
             If w = 12 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder12.EnableRaisingEvents = False
                 RemoveHandler watchfolder12.Created, AddressOf logchange2
                 RemoveHandler watchfolder12.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder12.Renamed, AddressOf logrename
             End If
             If w = 13 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder13.EnableRaisingEvents = False
                 RemoveHandler watchfolder13.Created, AddressOf logchange2
                 RemoveHandler watchfolder13.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder13.Renamed, AddressOf logrename
             End If
             If w = 14 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder14.EnableRaisingEvents = False
                 RemoveHandler watchfolder14.Created, AddressOf logchange2
                 RemoveHandler watchfolder14.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder14.Renamed, AddressOf logrename
             End If
             If w = 15 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder15.EnableRaisingEvents = False
                 RemoveHandler watchfolder15.Created, AddressOf logchange2
                 RemoveHandler watchfolder15.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder15.Renamed, AddressOf logrename
             End If
             If w = 16 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder16.EnableRaisingEvents = False
                 RemoveHandler watchfolder16.Created, AddressOf logchange2
                 RemoveHandler watchfolder16.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder16.Renamed, AddressOf logrename
             End If
             If w = 17 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder17.EnableRaisingEvents = False
                 RemoveHandler watchfolder17.Created, AddressOf logchange2
                 RemoveHandler watchfolder17.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder17.Renamed, AddressOf logrename
             End If
             If w = 18 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder18.EnableRaisingEvents = False
                 RemoveHandler watchfolder18.Created, AddressOf logchange2
                 RemoveHandler watchfolder18.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder18.Renamed, AddressOf logrename
             End If
             If w = 19 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder19.EnableRaisingEvents = False
                 RemoveHandler watchfolder19.Created, AddressOf logchange2
                 RemoveHandler watchfolder19.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder19.Renamed, AddressOf logrename
             End If
             If w = 20 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder20.EnableRaisingEvents = False
                 RemoveHandler watchfolder20.Created, AddressOf logchange2
                 RemoveHandler watchfolder20.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder20.Renamed, AddressOf logrename
             End If
             If w = 21 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder21.EnableRaisingEvents = False
                 RemoveHandler watchfolder21.Created, AddressOf logchange2
                 RemoveHandler watchfolder21.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder21.Renamed, AddressOf logrename
             End If
             If w = 22 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder22.EnableRaisingEvents = False
                 RemoveHandler watchfolder22.Created, AddressOf logchange2
                 RemoveHandler watchfolder22.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder22.Renamed, AddressOf logrename
             End If
             If w = 23 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder23.EnableRaisingEvents = False
                 RemoveHandler watchfolder23.Created, AddressOf logchange2
                 RemoveHandler watchfolder23.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder23.Renamed, AddressOf logrename
             End If
             If w = 24 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder24.EnableRaisingEvents = False
                 RemoveHandler watchfolder24.Created, AddressOf logchange2
                 RemoveHandler watchfolder24.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder24.Renamed, AddressOf logrename
             End If
             If w = 25 Then
-                watchfolder.EnableRaisingEvents = False
+                watchfolder25.EnableRaisingEvents = False
                 RemoveHandler watchfolder25.Created, AddressOf logchange2
                 RemoveHandler watchfolder25.Deleted, AddressOf logchange3
                 RemoveHandler watchfolder25.Renamed, AddressOf logrename

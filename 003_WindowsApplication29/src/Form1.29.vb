@@ -485,13 +485,13 @@ andde:
 
         If CheckedListBox19.Items.Count = 0 Then
             If ListView5.Items.Count > 0 Then
-                ComboBox4.SelectedIndex = 1
+                ComboBox4.SelectedIndex = 2
                 ListView5.Visible = True
                 ListView6.Visible = False
                 CheckedListBox19.Visible = False
                 Label78.Text = lng(173) + " : " + ListView5.Items.Count.ToString
             Else
-                ComboBox4.SelectedIndex = 2
+                ComboBox4.SelectedIndex = 3
                 ListView5.Visible = False
                 ListView6.Visible = True
                 CheckedListBox19.Visible = False
@@ -551,7 +551,7 @@ suit3:
 
             fichet = System.Windows.Forms.Application.StartupPath + "\imginst\reg\" + reg + "\" + nominstall
             fiimg0 = New FileInfo(fichet)
-            ' A missing file stops the whole load and leaves Button27 disabled, because tj is past
+            ' A missing file stops the whole load and leaves Button28 disabled, because tj is past
             ' the line that enables it.
             If fiimg0.Exists = False Then
                 compmq3()
@@ -661,7 +661,7 @@ suit6:
             ProgressBar1.Value = 0
         Next mq
 tre:
-        Button27.Enabled = True
+        Button28.Enabled = True
 tj:
     End Sub
 

@@ -608,7 +608,7 @@ Partial Public Class Form1
 
             If lance2 = "HD Observer" Then
 
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv2").DeleteValue(lance2)
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv").DeleteValue(lance2)
 
             End If
 

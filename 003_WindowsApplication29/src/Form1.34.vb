@@ -227,7 +227,7 @@ Partial Public Class Form1
             Dim fichietat2me As String = Application.StartupPath & "\imginst\progdem\" & nominstall2
             fichme = New FileInfo(fichietatme)
             fich2me = New FileInfo(fichietat2me)
-            If fich1.Exists And fich2.Exists Then
+            If fichme.Exists And fich2me.Exists Then
 
                 fichierlecteurme = New StreamReader(fichietatme)
                 fichierlecteur2me = New StreamReader(fichietat2me)
@@ -444,7 +444,6 @@ Partial Public Class Form1
                     nomlog.Checked = False
                     nomlog2 = nomlog.Text
 
-                Next
                 ' Any failure here, such as a value already gone or denied access, is ignored, and
                 ' Button119 is still clicked.
                 Try
@@ -453,6 +452,7 @@ Partial Public Class Form1
                 Catch ex As Exception
 
                 End Try
+                Next
 
             End If
         End If
@@ -477,13 +477,13 @@ Partial Public Class Form1
                     nomlog.Checked = False
                     nomlog2 = nomlog.Text
 
-                Next
                 Try
                     Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").DeleteValue(CStr(nomlog2))
 
                 Catch ex As Exception
 
                 End Try
+                Next
 
             End If
         End If

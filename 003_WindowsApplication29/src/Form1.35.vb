@@ -13,6 +13,7 @@ Partial Public Class Form1
         Dim metalistte, sabitlikdizi As String
         Dim diz As String
         Dim etadizi As String
+        ListView18.Items.Clear()
         If ListView1.Visible = True Then
             If ListView1.SelectedIndices.Count = 0 Then
                 MsgBox(lng(526))
@@ -67,18 +68,14 @@ Partial Public Class Form1
             Next
             ' Removal waits until all selections are handled, because removing items inside the
             ' loop above would shift the indices held in SelectedIndices and xx. Every ListView18
-            ' entry is matched against this list by both text and path, including entries added by
-            ' earlier clicks.
+            ' entry is matched against this list by both text and path.
             For xx = 0 To ListView18.Items.Count - 1
                 ii = ListView1.Items.Count - 1
-                i = 0
-                ' i is raised before the first test, so the first index tested is 1.
-                Do
-                    i = i + 1
+                For i = ListView1.Items.Count - 1 To 0 Step -1
                     If ListView1.Items.Item(i).Text = ListView18.Items.Item(xx).Text And ListView1.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(xx).SubItems(2).Text Then
                         ListView1.Items.RemoveAt(i)
                     End If
-                Loop Until i >= ListView1.Items.Count - 1
+                Next
             Next
         End If
 
@@ -120,13 +117,11 @@ Partial Public Class Form1
             Next
             For xx = 0 To ListView18.Items.Count - 1
                 ii = ListView19.Items.Count - 1
-                i = 0
-                Do
-                    i = i + 1
+                For i = ListView19.Items.Count - 1 To 0 Step -1
                     If ListView19.Items.Item(i).Text = ListView18.Items.Item(xx).Text And ListView19.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(xx).SubItems(2).Text Then
                         ListView19.Items.RemoveAt(i)
                     End If
-                Loop Until i >= ListView19.Items.Count - 1
+                Next
             Next
         End If
 
@@ -167,13 +162,11 @@ Partial Public Class Form1
             Next
             For xx = 0 To ListView18.Items.Count - 1
                 ii = ListView20.Items.Count - 1
-                i = 0
-                Do
-                    i = i + 1
+                For i = ListView20.Items.Count - 1 To 0 Step -1
                     If ListView20.Items.Item(i).Text = ListView18.Items.Item(xx).Text And ListView20.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(xx).SubItems(2).Text Then
                         ListView20.Items.RemoveAt(i)
                     End If
-                Loop Until i >= ListView20.Items.Count - 1
+                Next
             Next
         End If
         If ListView21.Visible = True Then
@@ -213,13 +206,11 @@ Partial Public Class Form1
             Next
             For xx = 0 To ListView18.Items.Count - 1
                 ii = ListView21.Items.Count - 1
-                i = 0
-                Do
-                    i = i + 1
+                For i = ListView21.Items.Count - 1 To 0 Step -1
                     If ListView21.Items.Item(i).Text = ListView18.Items.Item(xx).Text And ListView21.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(xx).SubItems(2).Text Then
                         ListView21.Items.RemoveAt(i)
                     End If
-                Loop Until i >= ListView21.Items.Count - 1
+                Next
             Next
         End If
     End Sub

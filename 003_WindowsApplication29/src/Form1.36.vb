@@ -98,15 +98,13 @@ Partial Public Class Form1
 				ListView1.Items.Item(xx).SubItems(2).Text = x2
 				Dim aa As Integer
 				For aa = 0 To ListView18.Items.Count - 1
-					i = 0
-					Do 
-						i = i + 1
+					For i = ListView1.Items.Count - 1 To 0 Step -1
 						' A row is dropped only when both its name and its path equal a collected
 						' entry.
 						If ListView1.Items.Item(i).Text = ListView18.Items.Item(aa).Text And ListView1.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(aa).SubItems(2).Text Then
 							ListView1.Items.RemoveAt(i)
 						End If
-					Loop While i < ListView1.Items.Count - 1
+					Next
 				Next aa
 			Next xx
 		End If
@@ -171,13 +169,11 @@ Partial Public Class Form1
 				ListView19.Items.Item(xx).SubItems(2).Text = z1
 				Dim aa As Integer
 				For aa = 0 To ListView18.Items.Count - 1
-					i = 0
-					Do 
-						i = i + 1
+					For i = ListView19.Items.Count - 1 To 0 Step -1
 						If ListView19.Items.Item(i).Text = ListView18.Items.Item(aa).Text And ListView19.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(aa).SubItems(2).Text Then
 							ListView19.Items.RemoveAt(i)
 						End If
-					Loop While i < ListView19.Items.Count - 1
+					Next
 				Next aa
 			Next xx
 		End If
@@ -240,13 +236,11 @@ Partial Public Class Form1
 				ListView20.Items.Item(xx).SubItems(2).Text = x1
 				Dim aa As Integer
 				For aa = 0 To ListView18.Items.Count - 1
-					i = 0
-					Do 
-						i = i + 1
+					For i = ListView20.Items.Count - 1 To 0 Step -1
 						If ListView20.Items.Item(i).Text = ListView18.Items.Item(aa).Text And ListView20.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(aa).SubItems(2).Text Then
 							ListView20.Items.RemoveAt(i)
 						End If
-					Loop While i < ListView20.Items.Count - 1
+					Next
 				Next aa
 			Next xx
 		End If
@@ -310,13 +304,11 @@ Partial Public Class Form1
 				ListView21.Items.Item(xx).SubItems(2).Text = z3
 				Dim aa As Integer
 				For aa = 0 To ListView18.Items.Count - 1
-					i = 0
-					Do 
-						i = i + 1
+					For i = ListView21.Items.Count - 1 To 0 Step -1
 						If ListView21.Items.Item(i).Text = ListView18.Items.Item(aa).Text And ListView21.Items.Item(i).SubItems(2).Text = ListView18.Items.Item(aa).SubItems(2).Text Then
 							ListView21.Items.RemoveAt(i)
 						End If
-					Loop While i < ListView21.Items.Count - 1
+					Next
 				Next aa
 			Next xx
 		End If

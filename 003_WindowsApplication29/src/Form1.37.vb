@@ -270,7 +270,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Button128_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button128.Click
         Dim x, stocklecture As String, inc As Byte, v As Integer
-        Dim v1 As String
         Dim a, t, yu As Integer
         Dim fichier As String
 
@@ -437,7 +436,7 @@ Partial Public Class Form1
                         yu = yu + 1
                         If yu > t + 500 Then
                             t = yu
-                            Label1.Text = v1
+                            Label1.Text = contenu
                             Label6.Text = lng(252) + " : " + CStr(yu)
                             Label1.Update()
                             Label6.Update()

@@ -44,6 +44,7 @@ Partial Public Class Form1
                 MsgBox(lng(256) + vbCr + lng(257) + vbCr + lng(258), MsgBoxStyle.Critical)
             Case Else
                 ReDim paths(3)
+                ListView18.Items.Clear()
                 ' Opens the dialog at fulpat with nam44 cut off the end. For example
                 ' "C:\Music\a.mp3" with "a.mp3" gives "C:\Music\".
                 FolderBrowserDialog3.SelectedPath = Mid(fulpat, 1, Len(fulpat) - Len(nam44))
@@ -127,18 +128,14 @@ Partial Public Class Form1
                         Else
                         End If
                     Next
-                    ' ListView18 is not cleared in this function, so entries left there by earlier
-                    ' calls are also removed from this list.
                     For my10 = 0 To ListView18.Items.Count - 1
-                        my12 = 0
-                        Do
-                            my12 = my12 + 1 ' delete  dublicates
+                        For my12 = ListView1.Items.Count - 1 To 0 Step -1
                             ' Entries are matched on name and path only; the recursion flag is not
                             ' compared.
                             If StrComp(ListView1.Items(my12).Text, ListView18.Items(my10).Text) = 0 And StrComp(ListView1.Items(my12).SubItems(2).Text, ListView18.Items(my10).SubItems(2).Text) = 0 Then
                                 ListView1.Items.RemoveAt(my12)
                             End If
-                        Loop Until my12 >= ListView1.Items.Count - 1
+                        Next
 
                     Next
                     'attatch new line
@@ -181,13 +178,11 @@ Partial Public Class Form1
                     Next
                     ' The same removal pass as for ListView1, against ListView19.
                     For my2 = 0 To ListView18.Items.Count - 1
-                        my3 = 0
-                        Do
-                            my3 = my3 + 1
+                        For my3 = ListView19.Items.Count - 1 To 0 Step -1
                             If StrComp(ListView19.Items(my3).Text, ListView18.Items(my2).Text) = 0 And StrComp(ListView19.Items(my3).SubItems(2).Text, ListView18.Items(my2).SubItems(2).Text) = 0 Then ' delete  dublicates
                                 ListView19.Items.RemoveAt(my3)
                             End If
-                        Loop Until my3 >= ListView19.Items.Count - 1
+                        Next
 
                     Next
                     'attatch new line
@@ -230,13 +225,11 @@ Partial Public Class Form1
                     Next
                     ' The same removal pass as for ListView1, against ListView20.
                     For my6 = 0 To ListView18.Items.Count - 1
-                        my7 = 0
-                        Do
-                            my7 = my7 + 1
+                        For my7 = ListView20.Items.Count - 1 To 0 Step -1
                             If StrComp(ListView20.Items(my7).Text, ListView18.Items(my6).Text) = 0 And StrComp(ListView20.Items(my7).SubItems(2).Text, ListView18.Items(my6).SubItems(2).Text) = 0 Then ' delete  dublicates
                                 ListView20.Items.RemoveAt(my7)
                             End If
-                        Loop Until my7 >= ListView20.Items.Count - 1
+                        Next
 
                     Next
                     'attatch new line
@@ -280,13 +273,11 @@ Partial Public Class Form1
                     Next
                     ' The same removal pass as for ListView1, against ListView21.
                     For pl20 = 0 To ListView18.Items.Count - 1
-                        o1 = 0
-                        Do
-                            o1 = o1 + 1
+                        For o1 = ListView21.Items.Count - 1 To 0 Step -1
                             If StrComp(ListView21.Items(o1).Text, ListView18.Items(pl20).Text) = 0 And StrComp(ListView21.Items(o1).SubItems(2).Text, ListView18.Items(pl20).SubItems(2).Text) = 0 Then ' delete  dublicates
                                 ListView21.Items.RemoveAt(o1)
                             End If
-                        Loop Until o1 >= ListView21.Items.Count - 1
+                        Next
 
                     Next
                     'attatch new line

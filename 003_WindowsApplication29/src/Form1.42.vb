@@ -549,19 +549,19 @@ septr:
         If quoi > 0 Then
         Else
             Button8.PerformClick()
-            TabControl3.SelectedTab = TabPage18
+            TabControl6.SelectedTab = TabPage18
             Button42.PerformClick()
         End If
     End Sub
-    Private Sub MenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
         Button6.PerformClick()
         TabControl5.SelectedTab = TabPage20
     End Sub
-    Private Sub MenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
         Button6.PerformClick()
         TabControl5.SelectedTab = TabPage17
     End Sub
-    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
         Button6.PerformClick()
         TabControl5.SelectedTab = TabPage16
     End Sub

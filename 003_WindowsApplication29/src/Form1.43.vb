@@ -16,8 +16,8 @@ Partial Public Class Form1
     ''' Each visible list among ListView1, 19, 20 and 21 is handled in turn by the same steps. A
     ''' block with no selection shows lng(526) and exits, so the lists after it are not processed.
     ''' </summary>
-    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        ListView18.Items.Clear()
         If ListView1.Visible = True Then
             If ListView1.SelectedIndices.Count = 0 Then MsgBox(lng(526)) : Exit Sub
             Dim sta As String = lng(519)
@@ -61,18 +61,14 @@ Partial Public Class Form1
                     ' effect, this row no longer equals lng(519), so a later selected row with the
                     ' same text will prompt about it.
                     ListView1.Items(Selection).SubItems(2).Text = sta
-                    ' ListView18 is not cleared here. The removal compares against every row it
-                    ' holds, including rows added by earlier clicks.
                     For a As Integer = 0 To ListView18.Items.Count - 1
-                        Dim z As Integer = 0
-                        Do
-                            z = z + 1
+                        For z As Integer = ListView1.Items.Count - 1 To 0 Step -1
                             ' A row is removed only when both its text and its column 2 match a
                             ' ListView18 row.
                             If ListView1.Items(z).Text = ListView18.Items(a).Text And ListView1.Items(z).SubItems(2).Text = ListView18.Items(a).SubItems(2).Text Then
                                 ListView1.Items.RemoveAt(z)
                             End If
-                        Loop While z < ListView1.Items.Count - 1
+                        Next
                     Next
                 Catch ex As Exception
                 End Try
@@ -111,13 +107,11 @@ Partial Public Class Form1
                     ListView19.Items(Selection).SubItems(2).Text = sta
 
                     For a As Integer = 0 To ListView18.Items.Count - 1
-                        Dim z As Integer = 0
-                        Do
-                            z = z + 1
+                        For z As Integer = ListView19.Items.Count - 1 To 0 Step -1
                             If ListView19.Items(z).Text = ListView18.Items(a).Text And ListView19.Items(z).SubItems(2).Text = ListView18.Items(a).SubItems(2).Text Then
                                 ListView19.Items.RemoveAt(z)
                             End If
-                        Loop While z < ListView19.Items.Count - 1
+                        Next
                     Next
                 Catch ex As Exception
 
@@ -158,13 +152,11 @@ Partial Public Class Form1
 
 
                     For a As Integer = 0 To ListView18.Items.Count - 1
-                        Dim z As Integer = 0
-                        Do
-                            z = z + 1
+                        For z As Integer = ListView20.Items.Count - 1 To 0 Step -1
                             If ListView20.Items(z).Text = ListView18.Items(a).Text And ListView20.Items(z).SubItems(2).Text = ListView18.Items(a).SubItems(2).Text Then
                                 ListView20.Items.RemoveAt(z)
                             End If
-                        Loop While z < ListView20.Items.Count - 1
+                        Next
                     Next
                 Catch ex As Exception
 
@@ -204,13 +196,11 @@ Partial Public Class Form1
 
 
                     For a As Integer = 0 To ListView18.Items.Count - 1
-                        Dim z As Integer = 0
-                        Do
-                            z = z + 1
+                        For z As Integer = ListView21.Items.Count - 1 To 0 Step -1
                             If ListView21.Items(z).Text = ListView18.Items(a).Text And ListView21.Items(z).SubItems(2).Text = ListView18.Items(a).SubItems(2).Text Then
                                 ListView21.Items.RemoveAt(z)
                             End If
-                        Loop While z < ListView21.Items.Count - 1
+                        Next
                     Next
                 Catch ex As Exception
 

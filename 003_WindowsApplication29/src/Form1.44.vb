@@ -143,7 +143,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
         extrins()
     End Sub
 
