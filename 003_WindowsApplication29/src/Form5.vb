@@ -353,7 +353,7 @@ Public Class Form5
             ' This handles an end date in the next month: days left in the current month plus the
             ' end day. On 20 February in a 28-day month, with the end on 5 March, that is 8 + 5 =
             ' 13.
-            If tt2 < tt4 Then
+            If tt2 <> tt4 Then
                 Dim qqt3 As Integer = tt3
                 Dim qqt1 As Integer = System.DateTime.DaysInMonth(datd.Year, datd.Month) - datd.Day
                 datresfin = qqt3 + qqt1
