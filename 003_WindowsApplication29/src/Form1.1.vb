@@ -644,10 +644,10 @@ Partial Public Class Form1
         Me.Button9.Name = "Button9"
         Me.Button9.Size = New System.Drawing.Size(120, 48)
         Me.Button9.TabIndex = 9
-        Me.Panel3.Controls.Add(Me.TabControl3)
+        Me.Panel3.Controls.Add(Me.TabControl1)
         Me.Panel3.Controls.Add(Me.TabControl6)
         Me.Panel3.Controls.Add(Me.TabControl2)
-        Me.Panel3.Controls.Add(Me.TabControl1)
+        Me.Panel3.Controls.Add(Me.TabControl3)
         Me.Panel3.Controls.Add(Me.TabControl5)
         Me.Panel3.Controls.Add(Me.TabControl4)
         Me.Panel3.Location = New System.Drawing.Point(150, 0)

@@ -5,6 +5,9 @@
 Imports System.Threading
 Imports System.Collections.Generic
 
+' un seul programme par série de tests : les tests passent l'un après l'autre
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Module Programme
     Public F As Form1
     ' réponses du test, par nom de fenêtre (Form6, Form9 ...) ou "msg" pour un message : servies dans l'ordre
