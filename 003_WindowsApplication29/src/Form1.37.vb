@@ -82,9 +82,9 @@ Partial Public Class Form1
                     Catch ex As Exception
                         cfics = ""
                     End Try
-                    ' "Tend////" marks the end of the recorded entries. Lines after it are
-                    ' ignored.
-                    If lecap = "Tend////" Then Exit Do
+                    ' "Tend////" or the end of the file ends the recorded entries. Lines after the
+                    ' marker are ignored.
+                    If lecap = "Tend////" Or lecap Is Nothing Then Exit Do
                     ' An unchecked stage abandons the whole file, not just one line.
                     If CheckedListBox28.GetItemChecked(0) = False And disk = "1" Then Exit Do
                     If CheckedListBox28.GetItemChecked(1) = False And disk = "2" Then Exit Do

@@ -107,11 +107,12 @@ Partial Public Class Form1
 
         pol1(1) = Me.FolderBrowserDialog3.SelectedPath
 
-        ' A drive root such as "D:\" is trimmed to "D:", so stored paths never end in "\". The
-        ' prefix checks below append "\" themselves.
-        If Len(pol1(1)) = 3 And Mid(pol1(1), 3, 1) = "\" Then
+        ' A trailing "\" (a drive root such as "D:\", or the preset folder "C:\data\" given back as
+        ' is) is trimmed, so stored paths never end in "\". The prefix checks below append "\"
+        ' themselves.
+        If Mid(pol1(1), Len(pol1(1)), 1) = "\" Then
 
-            pol1(1) = Mid(pol1(1), 1, 2)
+            pol1(1) = Mid(pol1(1), 1, Len(pol1(1)) - 1)
         End If
 
         ' A Yes answer sets the mode to lng(177). Existing entries with that mode cover paths
