@@ -426,9 +426,10 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' Loads every stored option. loadopt3 to loadopt6 need their drive lists filled first, because
-    ''' they only match against items already present.
+    ''' they only match against items already present. Nothing stored gives the defaults, as at start.
     ''' </summary>
     Private Sub Button51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button51.Click
+        Try
         loadopt()
         loadopt2()
         loadopt3()
@@ -448,6 +449,10 @@ Partial Public Class Form1
         loadopt18()
         loadopt19()
         loadopt20()
+        Catch
+            paramdef() : paramdef2()
+            MsgBox(lng(485) + vbCr + lng(486) + vbCr + lng(487))
+        End Try
     End Sub
     ''' <summary>
     ''' Stores every option in the same sequence as the load button.
