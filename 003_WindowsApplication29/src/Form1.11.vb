@@ -134,7 +134,7 @@ Partial Public Class Form1
             annuler()
             If responseannuler = MsgBoxResult.Yes Then
                 inibas()
-                timpat = True
+                timpat = True : responseannuler = 0
                 If quoi = 1 Then
                     Button1.Enabled = True
                     Button13.Enabled = False

@@ -108,6 +108,7 @@ Partial Public Class Form1
                 Select Case quoi
                     Case 1
                         f1 = New System.IO.FileInfo(Mid(ch3, 8))
+                        Dim dossier As String = Replace(IO.Path.GetDirectoryName(Mid(ch3, 8)), "/", "\") ' DirectoryName donne ici le chemin complet de Linux
                         For j As Integer = 0 To ListView1.Items.Count - 1
                             ' The name test is case-sensitive, while the directory tests below
                             ' compare in lower case.
@@ -116,7 +117,7 @@ Partial Public Class Form1
                                 ' column 2 exactly, ignoring case. Otherwise column 2 only has to
                                 ' be a prefix of the directory.
                                 If ListView1.Items(j).SubItems(3).Text = lng(176) Then
-                                    If ListView1.Items(j).SubItems(2).Text.ToLower = f1.DirectoryName.ToLower Then
+                                    If ListView1.Items(j).SubItems(2).Text.ToLower = dossier.ToLower Then
                                         ' If column 1 equals lng(243), the user is asked first
                                         ' through avert. Other matching entries are deleted
                                         ' without a prompt.
@@ -167,7 +168,7 @@ Partial Public Class Form1
                                     ' Prefix match. For an entry "C:\App", the first 6 characters
                                     ' of "C:\Apps\Bin" are "C:\App", so that directory matches
                                     ' just as "C:\App\Bin" does.
-                                    If ListView1.Items(j).SubItems(2).Text.ToLower = Mid(f1.DirectoryName, 1, Len(ListView1.Items(j).SubItems(2).Text)).ToLower Then
+                                    If ListView1.Items(j).SubItems(2).Text.ToLower = Mid(dossier, 1, Len(ListView1.Items(j).SubItems(2).Text)).ToLower Then
                                         If ListView1.Items(j).SubItems(1).Text = lng(243) Then
                                             shdb1 = 0
                                             avert2(f1.Name, ListView1.Items(j).SubItems(2).Text)
