@@ -171,11 +171,7 @@ Partial Public Class Form1
             For Each lg As String In logiciel2
                 b1 = False
 
-                ' The search starts at av1, which grows by one per match instead of jumping past
-                ' the matched index. Shared entries must therefore keep the same relative order in
-                ' both files. Example: prov1 is A,B and prov2 is B,A. B matches at index 1 and av1
-                ' becomes 1. A is then searched only from index 1 onward, so it is counted as new.
-                For i = av1 To maxall
+                For i = 0 To maxall
                     If lg = logiciel(i) Then
 
                         b1 = True
@@ -254,7 +250,7 @@ Partial Public Class Form1
                     b2 = False
 
 
-                    For i2 = av2 To maxallme
+                    For i2 = 0 To maxallme
 
                         If lg = logicielme(i2) Then
 
@@ -409,7 +405,7 @@ Partial Public Class Form1
 
 
                 Next
-                Button119.PerformClick()
+                progdemref()
             Else
                 compmq3()
             End If

@@ -131,6 +131,7 @@ Partial Public Class Form1
         opening.Label1.Text = lng(482)
         If serval = False Then
             Me.Close()
+            End
         End If
 
 
