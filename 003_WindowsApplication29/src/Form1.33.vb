@@ -104,6 +104,8 @@ Partial Public Class Form1
             sr2 = New StreamReader(p2)
             STR = sr.ReadToEnd()
             STR2 = sr2.ReadToEnd()
+            sr.Close()
+            sr2.Close()
             temptb = STR.Split("-"c)
             temptb2 = STR2.Split("-"c)
             j = 0
@@ -157,9 +159,6 @@ Partial Public Class Form1
 
             ProgressBar1.Value = 65
             ProgressBar2.Value = 65
-
-            sr.Close()
-            sr2.Close()
 
 
             compmq = Application.StartupPath
@@ -232,6 +231,8 @@ Partial Public Class Form1
                 sr5 = New StreamReader(p2)
                 STR3 = sr4.ReadToEnd()
                 STR4 = sr5.ReadToEnd()
+                sr4.Close()
+                sr5.Close()
                 temptb = STR3.Split("-"c)
                 temptb2 = STR4.Split("-"c)
                 stri = False
@@ -284,9 +285,6 @@ Partial Public Class Form1
 
                 ProgressBar1.Value = 85
                 ProgressBar2.Value = 85
-
-                sr4.Close()
-                sr5.Close()
 
                 dirInfo = New DirectoryInfo(racine)
                 dirInfo.CreateSubdirectory(str13 & "\Live")
