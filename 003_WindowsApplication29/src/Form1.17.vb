@@ -320,7 +320,7 @@ Partial Public Class Form1
                 ' Only entries outside the chosen folder, and outside the Cookies and
                 ' InternetCache folders, are kept. Each test compares, ignoring case, the leading
                 ' characters of the path with the full folder path.
-                If yaz <> "" And Mid(yaz, 8, lenlab).ToLower <> FolderBrowserDialog1.SelectedPath.ToLower And Mid(yaz, 8, lennoyou).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.Cookies).ToLower And Mid(yaz, 8, lenprf).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.InternetCache).ToLower Then
+                If yaz <> "" And Mid(yaz, 8, lenlab).ToLower <> FolderBrowserDialog1.SelectedPath.ToLower And (lennoyou = 0 Or Mid(yaz, 8, lennoyou).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.Cookies).ToLower) And (lenprf = 0 Or Mid(yaz, 8, lenprf).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.InternetCache).ToLower) Then
                     ' The path starts at character 8, after a seven-character tag whose first four
                     ' characters give the type.
                     b2(0) = Mid(yaz, 8)
@@ -440,7 +440,7 @@ Partial Public Class Form1
 
                 ' This mirrors downhorscib: it keeps entries whose path starts with the chosen
                 ' folder and still excludes Cookies and InternetCache.
-                If yaz <> "" And Mid(yaz, 8, lenlab).ToLower = FolderBrowserDialog1.SelectedPath.ToLower And Mid(yaz, 8, lennoyou).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.Cookies).ToLower And Mid(yaz, 8, lenprf).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.InternetCache).ToLower Then
+                If yaz <> "" And Mid(yaz, 8, lenlab).ToLower = FolderBrowserDialog1.SelectedPath.ToLower And (lennoyou = 0 Or Mid(yaz, 8, lennoyou).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.Cookies).ToLower) And (lenprf = 0 Or Mid(yaz, 8, lenprf).ToLower <> Environment.GetFolderPath(Environment.SpecialFolder.InternetCache).ToLower) Then
                     b2(0) = Mid(yaz, 8)
                     If Mid(yaz, 1, 4) = "file" Then
                         b2(2) = lng(174)

@@ -27,38 +27,41 @@ Partial Public Class Form1
     ''' in ListView20.
     ''' </summary>
     Private Sub logchange2(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
+        ' Les watchers appellent depuis d'autres threads : le travail se fait sur celui de la fenêtre
+        If InvokeRequired Then BeginInvoke(New IO.FileSystemEventHandler(AddressOf logchange2), source, e) : Return
+        Dim chem As String = e.FullPath.Replace("/", "\") ' Mono joint le nom au dossier surveillé par "/"
         Dim chemin As String
-        Dim f As New FileInfo(e.FullPath)
+        Dim f As New FileInfo(chem)
         ' A path under any excluded folder returns before anything is logged or counted.
         Select Case quoi
             Case 1
                 For Each chemin In ListBox3.Items
                     ' Case-insensitive prefix test. Mid returns fewer characters when the path is
                     ' shorter than the entry, so the length check is what rejects that case.
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
 
                     End If
                 Next
             Case 2
                 For Each chemin In ListBox2.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 3
                 For Each chemin In ListBox1.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 4
                 For Each chemin In ListBox6.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
@@ -70,9 +73,9 @@ Partial Public Class Form1
             ' In modes 2 and 3 each event adds two ListBox5 lines, so the count shown in Label2 is
             ' twice the number of events.
             If quoi = 3 Or quoi = 2 Then ListBox5.Items.Add("s:" & GetURL)
-            ListBox5.Items.Add("---- - " & e.FullPath)
+            ListBox5.Items.Add("---- - " & chem)
             ' Size is shown as a fraction of a kilobyte, e.g. 1536 bytes gives 1.5 Ko.
-            Label1.Text = e.FullPath & " - " & f.Length / 1024 & " Ko - " & lng(187) & " : " & Now
+            Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(187) & " : " & Now
             Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
             taillefich = taillefich + f.Length / 1024
             Label3.Text = lng(186) & " : " & taillefich
@@ -89,7 +92,9 @@ Partial Public Class Form1
         Select Case quoi
             Case 3 'si effacement
                 Dim kk As Integer
-                Dim mafile As FileInfo = New FileInfo(e.FullPath)
+                Dim mafile As FileInfo = New FileInfo(chem)
+                ' DirectoryName donne ici le chemin complet de Linux : le dossier se prend dans le chemin
+                Dim dossier As String = Replace(IO.Path.GetDirectoryName(chem), "/", "\")
                 ' Every row is checked, so several matching rows can each act on the same file.
                 For kk = 0 To ListView20.Items.Count - 1
                     ' Column 0 holds a file name, compared without case.
@@ -97,7 +102,7 @@ Partial Public Class Form1
                         ' When column 3 equals lng(176), the folder in column 2 must match
                         ' exactly. Otherwise it is treated as a prefix, so subfolders match too.
                         If ListView20.Items(kk).SubItems(3).Text = lng(176) Then
-                            If ListView20.Items(kk).SubItems(2).Text.ToLower = mafile.DirectoryName.ToLower Then
+                            If ListView20.Items(kk).SubItems(2).Text.ToLower = dossier.ToLower Then
                                 ' Column 1 equal to lng(243) means the user is asked first.
                                 ' Otherwise the file is deleted without asking.
                                 If ListView20.Items(kk).SubItems(1).Text = lng(243) Then
@@ -144,7 +149,7 @@ Partial Public Class Form1
                         Else
                             ' Folder prefix match. The lng(519) check below is independent and
                             ' runs for the same row as well.
-                            If ListView20.Items(kk).SubItems(2).Text.ToLower = Mid(mafile.DirectoryName, 1, Len(ListView20.Items(kk).SubItems(2).Text)).ToLower Then
+                            If ListView20.Items(kk).SubItems(2).Text.ToLower = Mid(dossier, 1, Len(ListView20.Items(kk).SubItems(2).Text)).ToLower Then
                                 If ListView20.Items(kk).SubItems(1).Text = lng(243) Then
                                     shdb1 = 0
                                     avert2(mafile.Name, ListView20.Items(kk).SubItems(2).Text)
@@ -228,46 +233,48 @@ Partial Public Class Form1
     ''' Same exclusion and logging as logchange2, with a different label text and no deletion.
     ''' </summary>
     Private Sub logchange3(ByVal source As Object, ByVal e As System.IO.FileSystemEventArgs)
+        If InvokeRequired Then BeginInvoke(New IO.FileSystemEventHandler(AddressOf logchange3), source, e) : Return
+        Dim chem As String = e.FullPath.Replace("/", "\")
         ' Each failing statement is skipped on its own. For a file that no longer exists, Label1
         ' and the size total are not updated, but the count and Label3 still are.
         On Error Resume Next
 
         Dim chemin As String
-        Dim f As New FileInfo(e.FullPath)
+        Dim f As New FileInfo(chem)
         Select Case quoi
             Case 1
                 For Each chemin In ListBox3.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 2
                 For Each chemin In ListBox2.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 3
                 For Each chemin In ListBox1.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 4
                 For Each chemin In ListBox6.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
         End Select
 
         If quoi = 2 Or quoi = 3 Then ListBox5.Items.Add("s:" & GetURL)
-        ListBox5.Items.Add("---- - " & e.FullPath)
-        Label1.Text = e.FullPath & " - " & f.Length / 1024 & " Ko - " & lng(188) & " : " & Now
+        ListBox5.Items.Add("---- - " & chem)
+        Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(188) & " : " & Now
         Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
         taillefich = taillefich + f.Length / 1024
         Label3.Text = lng(186) & " : " & taillefich
@@ -281,45 +288,47 @@ Partial Public Class Form1
     ''' Logs and tests exclusions using the new path only. The old name is not recorded.
     ''' </summary>
     Public Sub logrename(ByVal source As Object, ByVal e As System.IO.RenamedEventArgs)
+        If InvokeRequired Then BeginInvoke(New IO.RenamedEventHandler(AddressOf logrename), source, e) : Return
+        Dim chem As String = e.FullPath.Replace("/", "\")
 
         On Error Resume Next
 
         Dim chemin As String
-        Dim f As New FileInfo(e.FullPath)
+        Dim f As New FileInfo(chem)
         Select Case quoi
             Case 1
                 For Each chemin In ListBox3.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 2
                 For Each chemin In ListBox2.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 3
                 For Each chemin In ListBox1.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
             Case 4
                 For Each chemin In ListBox6.Items
-                    If chemin.ToLower = Mid(e.FullPath, 1, Len(chemin)).ToLower _
-                        And Len(e.FullPath) >= Len(chemin) Then
+                    If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower _
+                        And Len(chem) >= Len(chemin) Then
                         Return
                     End If
                 Next
         End Select
 
         If quoi = 2 Or quoi = 3 Then ListBox5.Items.Add("s:" & GetURL)
-        ListBox5.Items.Add("---- - " & e.FullPath)
-        Label1.Text = e.FullPath & " - " & f.Length / 1024 & " Ko - " & lng(189) & " : " & Now
+        ListBox5.Items.Add("---- - " & chem)
+        Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(189) & " : " & Now
         Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
         taillefich = taillefich + f.Length / 1024
         Label3.Text = lng(186) & " : " & taillefich

@@ -321,6 +321,7 @@ Partial Public Class Form1
 
                     Dim flitem As FileInfo
                     flitem = New FileInfo(Mid(lig, 8))
+                    Dim dossier As String = Replace(IO.Path.GetDirectoryName(Mid(lig, 8)), "/", "\") ' DirectoryName donne ici le chemin complet de Linux
 
                     ' Every row is checked, not just the first match. A file that matches several
                     ' rows is tried, and may be prompted for, once per row.
@@ -330,7 +331,7 @@ Partial Public Class Form1
                             ' the rule's folder exactly, ignoring case. Any other value sends the
                             ' row to the prefix and lng(519) checks below.
                             If ListView1.Items(j).SubItems(3).Text = lng(176) Then
-                                If ListView1.Items(j).SubItems(2).Text.ToLower = flitem.DirectoryName.ToLower Then
+                                If ListView1.Items(j).SubItems(2).Text.ToLower = dossier.ToLower Then
 
 
                                     ' When the second column equals lng(243), the user is asked
@@ -381,7 +382,7 @@ Partial Public Class Form1
                                 ' of the file's folder as the rule's folder has. A rule folder of
                                 ' "C:\Prog" matches files in "C:\Prog\Sub". A rule folder longer
                                 ' than the file's folder never matches.
-                                If ListView1.Items(j).SubItems(2).Text.ToLower = Mid(flitem.DirectoryName, 1, Len(ListView1.Items(j).SubItems(2).Text)).ToLower Then
+                                If ListView1.Items(j).SubItems(2).Text.ToLower = Mid(dossier, 1, Len(ListView1.Items(j).SubItems(2).Text)).ToLower Then
 
 
                                     If ListView1.Items(j).SubItems(1).Text = lng(243) Then
@@ -471,13 +472,14 @@ Partial Public Class Form1
                         Dim flitem As FileInfo
                         ' As when pruning the list, the path starts at character 8 of the line.
                         flitem = New FileInfo(Mid(lig, 8))
+                        Dim dossier As String = Replace(IO.Path.GetDirectoryName(Mid(lig, 8)), "/", "\") ' DirectoryName donne ici le chemin complet de Linux
 
                         For j = 0 To ListView19.Items.Count - 1
 
                             If flitem.Name.ToLower = ListView19.Items(j).Text.ToLower Then
                                 If ListView19.Items(j).SubItems(3).Text = lng(176) Then
 
-                                    If ListView19.Items(j).SubItems(2).Text.ToLower = flitem.DirectoryName.ToLower Then
+                                    If ListView19.Items(j).SubItems(2).Text.ToLower = dossier.ToLower Then
 
 
                                         If ListView19.Items(j).SubItems(1).Text = lng(243) Then
@@ -515,7 +517,7 @@ Partial Public Class Form1
                                     End If
                                 Else
 
-                                    If ListView19.Items(j).SubItems(2).Text.ToLower = Mid(flitem.DirectoryName, 1, Len(ListView19.Items(j).SubItems(2).Text)).ToLower Then
+                                    If ListView19.Items(j).SubItems(2).Text.ToLower = Mid(dossier, 1, Len(ListView19.Items(j).SubItems(2).Text)).ToLower Then
 
 
                                         If ListView19.Items(j).SubItems(1).Text = lng(243) Then
