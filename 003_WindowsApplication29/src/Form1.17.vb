@@ -314,7 +314,7 @@ Partial Public Class Form1
             ' Lines starting with "s" set column 4 only. b2 is reused across lines, so that value
             ' stays on every following row until the next "s" line.
             If Mid(yaz, 1, 1) = "s" Then
-                b2(4) = Mid(yaz, 2)
+                b2(4) = Mid(yaz, 3)
             Else
 
                 ' Only entries outside the chosen folder, and outside the Cookies and
@@ -435,7 +435,7 @@ Partial Public Class Form1
                 Exit For
             End If
             If Mid(yaz, 1, 1) = "s" Then
-                b2(4) = Mid(yaz, 2)
+                b2(4) = Mid(yaz, 3)
             Else
 
                 ' This mirrors downhorscib: it keeps entries whose path starts with the chosen

@@ -52,7 +52,7 @@ Partial Public Class Form1
             ' A line starting with "s" holds no path. Its text goes into column 4 of every row
             ' that follows, until the next such line.
             If Mid(line, 1, 1) = "s" Then
-                variable(4) = Mid(line, 2)
+                variable(4) = Mid(line, 3)
             Else
                 ' Keeps only entries whose path, which starts at character 8 after the type
                 ' prefix, begins with the Cookies folder. The comparison ignores case, and lg is
@@ -132,7 +132,7 @@ Partial Public Class Form1
         Dim bb As Integer
         For Each line In mline
             If Mid(line, 1, 1) = "s" Then
-                variable(4) = Mid(line, 2)
+                variable(4) = Mid(line, 3)
             Else
                 ' Works as in downcook, but keeps entries under the Internet cache folder.
                 If line <> "" And Mid(line, 8, lg).ToLower = GetFolderPath(SpecialFolder.InternetCache).ToLower Then
@@ -449,7 +449,7 @@ Partial Public Class Form1
         Dim bb As Integer
         For Each line In mline
             If Mid(line, 1, 1) = "s" Then
-                variable(4) = Mid(line, 2)
+                variable(4) = Mid(line, 3)
             Else
                 ' Shows every entry except those under the Cookies, Internet cache, Favorites and
                 ' History folders.

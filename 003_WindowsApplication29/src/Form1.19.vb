@@ -282,7 +282,7 @@ Partial Public Class Form1
         ListView16.Items.Clear()
         For Each substr In lines
             If Mid(substr, 1, 1) = "s" Then
-                tabinfo(4) = Mid(substr, 2)
+                tabinfo(4) = Mid(substr, 3)
             Else
                 ' Each entry has a 7-character type prefix, so the path starts at character 8.
                 ' Only paths whose first lenuser characters match the InternetCache folder,
@@ -319,7 +319,6 @@ Partial Public Class Form1
                     Dim chdt01 As DateTime
                     chdt01 = CDate("10.02.1601")
                     If CDate(tabinfo(3)) < chdt01 Then tabinfo(3) = "n/a"
-                    tabinfo(4) = GetURL()
 
                     ListView16.Items.Add(fo1.Name)
                     ListView16.Items(ListView16.Items.Count - 1).SubItems.AddRange(tabinfo)
@@ -383,7 +382,7 @@ Partial Public Class Form1
         ListView17.Items.Clear()
         For Each substr In lines
             If Mid(substr, 1, 1) = "s" Then
-                tabinfo(4) = Mid(substr, 2)
+                tabinfo(4) = Mid(substr, 3)
             Else
                 ' Same filter as the temporary files listing, applied to the Favorites folder.
                 If substr <> "" And Mid(substr, 8, lenuser).ToLower = Environment.GetFolderPath(Environment.SpecialFolder.Favorites).ToLower Then
@@ -413,7 +412,6 @@ Partial Public Class Form1
                     Dim chdt01 As DateTime
                     chdt01 = CDate("10.02.1601")
                     If CDate(tabinfo(3)) < chdt01 Then tabinfo(3) = "n/a"
-                    tabinfo(4) = GetURL()
 
                     ListView17.Items.Add(fo1.Name)
                     ListView17.Items(ListView17.Items.Count - 1).SubItems.AddRange(tabinfo)
@@ -476,7 +474,7 @@ Partial Public Class Form1
         ListView15.Items.Clear()
         For Each substr In lines
             If Mid(substr, 1, 1) = "s" Then
-                tabinfo(4) = Mid(substr, 2)
+                tabinfo(4) = Mid(substr, 3)
             Else
                 ' Same filter, applied to the Cookies folder.
                 If substr <> "" And Mid(substr, 8, lenuser).ToLower = Environment.GetFolderPath(Environment.SpecialFolder.Cookies).ToLower Then
@@ -505,7 +503,6 @@ Partial Public Class Form1
                     Dim chdt01 As DateTime
                     chdt01 = CDate("10.02.1601")
                     If CDate(tabinfo(3)) < chdt01 Then tabinfo(3) = "n/a"
-                    tabinfo(4) = GetURL()
 
                     ListView15.Items.Add(fo1.Name)
                     ListView15.Items(ListView15.Items.Count - 1).SubItems.AddRange(tabinfo)

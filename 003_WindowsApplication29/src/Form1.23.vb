@@ -55,12 +55,13 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Same inversion steps as inverse2, applied to CheckedListBox10. There is no visibility check,
-    ''' so it runs even while the list is hidden.
+    ''' Same inversion steps as inverse2, applied to CheckedListBox10 or to the file list shown.
     ''' </summary>
     Private Sub inverse10() Handles Button76.Click
+        lv10(2) : If Not CheckedListBox10.Visible Then Exit Sub
         Dim i As Object, k = 0
         Dim n = CheckedListBox10.CheckedItems.Count - 1
+        If n < 0 Then tout10() : Exit Sub
         Dim isc = CheckedListBox10.Items.Count - 1
         Dim items(n) As Object
         For Each i In CheckedListBox10.CheckedIndices
@@ -255,9 +256,10 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Checks every entry of CheckedListBox10 regardless of visibility.
+    ''' Checks every entry of CheckedListBox10 or of the file list shown.
     ''' </summary>
     Private Sub tout10() Handles Button73.Click
+        lv10(1) : If Not CheckedListBox10.Visible Then Exit Sub
         Dim ip As Object
         ip = CheckedListBox10.Items.Count - 1
         Dim i As Object
@@ -300,9 +302,10 @@ Partial Public Class Form1
         detout10()
     End Sub
     ''' <summary>
-    ''' Unchecks every entry of CheckedListBox10 regardless of visibility.
+    ''' Unchecks every entry of CheckedListBox10 or of the file list shown.
     ''' </summary>
     Private Sub detout10() Handles Button75.Click
+        lv10(0) : If Not CheckedListBox10.Visible Then Exit Sub
         Dim i As Object
         Dim ir = CheckedListBox10.Items.Count - 1
         For i = 0 To ir
@@ -390,8 +393,21 @@ Partial Public Class Form1
         End If
     End Sub
     Private Sub cl10() Handles Button74.Click
+        lv10(3)
+        If RichTextBox3.Visible Then RichTextBox3.Clear() : RichTextBox4.Clear()
         ' Clearing Items also drops the check state of the removed entries.
-        CheckedListBox10.Items.Clear()
+        If CheckedListBox10.Visible Then CheckedListBox10.Items.Clear()
+    End Sub
+    ' listes de fichiers de la navigation : seule la liste affichée change (0 décoche, 1 coche, 2 inverse, 3 vide)
+    Private Sub lv10(ByVal a As Integer)
+        For Each lv As ListView In New ListView() {ListView14, ListView15, ListView16, ListView17}
+            If lv.Visible And a = 3 Then lv.Items.Clear()
+            If lv.Visible Then
+                For Each it As ListViewItem In lv.Items
+                    it.Checked = If(a = 2, Not it.Checked, a = 1)
+                Next
+            End If
+        Next
     End Sub
     Private Sub cl12()
         ListView5.Items.Clear()

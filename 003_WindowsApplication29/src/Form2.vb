@@ -60,7 +60,7 @@ Public Class Form2
         ListBox1.Items.Clear()
 
         For i = 0 To myfiles.Length - 1
-            ListBox1.Items.Add(myfiles(i).ToString)
+            ListBox1.Items.Add(myfiles(i).Name)
         Next
         Label1.Text = lng(261) & " : " 'Attributs
         Label2.Text = lng(145) & " : " 'Taille

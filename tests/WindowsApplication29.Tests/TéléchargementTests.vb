@@ -92,7 +92,7 @@ Public Class TéléchargementTests
         Assert.True(f.Button33.Enabled)
         Assert.Equal({"c:\telech2\x.exe"}, Chemins(f.ListView10))
         Assert.Equal({"c:\autre\y.txt"}, Chemins(f.ListView11))
-        Assert.Contains("http://vue.test/", f.ListView10.Items(0).SubItems(5).Text)
+        Assert.Equal("http://vue.test/", f.ListView10.Items(0).SubItems(5).Text)
         ' on coche la clé et le fichier du dossier de téléchargement, puis Suppression (Form7)
         Sur(Sub()
                 f.ComboBox7.SelectedIndex = 2
