@@ -326,6 +326,8 @@ Private Sub arretersurvW()
             igk = igk + 1
             If System.IO.File.Exists(enleystrg) = True Then
                 Dim fi3 As New FileInfo(enleystrg)
+                ' DirectoryName donne ici le chemin complet de Linux : le dossier se prend dans la ligne
+                Dim dossier As String = Replace(IO.Path.GetDirectoryName(enleystrg), "/", "\")
 
                 ' Every rule is scanned without stopping early, so one file can be acted on by
                 ' several rules.
@@ -336,7 +338,7 @@ Private Sub arretersurvW()
                         ' When column 3 holds lng(176), the file's folder must equal the rule's
                         ' folder exactly. Otherwise the rule folder is matched as a prefix.
                         If ListView21.Items(uuu).SubItems(3).Text = lng(176) Then
-                            If ListView21.Items(uuu).SubItems(2).Text.ToLower = fi3.DirectoryName.ToLower Then
+                            If ListView21.Items(uuu).SubItems(2).Text.ToLower = dossier.ToLower Then
                                 ' When column 1 holds lng(243), the user is asked first. shdb1 is
                                 ' reset to 0 so that an earlier answer is not reused, and the file
                                 ' is deleted only if shdb1 is 1 after the prompt.
@@ -381,9 +383,9 @@ Private Sub arretersurvW()
                             End If
                         Else
                             ' Prefix match, case-insensitive. A rule folder "C:\Data" compares
-                            ' against Mid(fi3.DirectoryName, 1, 7), so it matches both "C:\Data"
+                            ' against Mid(dossier, 1, 7), so it matches both "C:\Data"
                             ' and "C:\Data\Sub".
-                            If ListView21.Items(uuu).SubItems(2).Text.ToLower = Mid(fi3.DirectoryName, 1, Len(ListView21.Items(uuu).SubItems(2).Text)).ToLower Then
+                            If ListView21.Items(uuu).SubItems(2).Text.ToLower = Mid(dossier, 1, Len(ListView21.Items(uuu).SubItems(2).Text)).ToLower Then
                                 If ListView21.Items(uuu).SubItems(1).Text = lng(243) Then
                                     shdb1 = 0
                                     avert2(fi3.Name, ListView21.Items(uuu).SubItems(2).Text)

@@ -28,7 +28,7 @@ Partial Public Class Form1
             If chemin.ToLower = Mid(chem, 1, Len(chemin)).ToLower And Len(chem) >= Len(chemin) Then Return
         Next
         Dim f As New IO.FileInfo(chem)
-        Dim taille As String = ""
+        Dim taille As String = "0"
         If f.Exists Then
             taille = CStr(f.Length / 1024)
             Label1.Text = chem & " - " & taille & " Ko - " & evt & " : " & Now
