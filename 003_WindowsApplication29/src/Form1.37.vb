@@ -260,6 +260,7 @@ Partial Public Class Form1
                 Loop
 
             End If
+            monstreamread.Close()
         Next fichier
     End Sub
 
@@ -459,6 +460,7 @@ Partial Public Class Form1
 
 
                 Loop
+                monstreamread.Close()
 
             Next fichier
         Next inc

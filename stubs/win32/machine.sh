@@ -3,7 +3,7 @@
 # c:\windows\system32\config, HKCU in the user's profile), seeds the registry keys that Windows and
 # Internet Explorer hold (only those missing), installs the files of each SRC folder given before "--"
 # into c:\Program Files\WindowsApplication29 with the DLL stand-ins beside them, then runs CMD in DIR
-# with the preload library (under xvfb-run -a when there is no display).
+# with the preload library (under xvfb-run -a, with a window manager, when there is no display).
 # usage: machine.sh DIR [SRC...] [-- CMD...]
 set -e
 ici=$(cd "$(dirname "$0")" && pwd)
@@ -44,4 +44,5 @@ export HOME="$profil" MONO_REGISTRY_PATH="$m/c:/windows/system32/config" MONO_IO
 	USERPROFILE='c:\Documents and Settings\User' ALLUSERSPROFILE='c:\Documents and Settings\All Users' \
 	XDG_DESKTOP_DIR='c:\Documents and Settings\User\Desktop'
 [ -n "$DISPLAY" ] && exec "$@"
-exec xvfb-run -a -s "-screen 0 1280x1024x24" "$@"
+# a window manager, as on a desktop: without one the windows are never activated (Form1_Activated)
+exec xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'matchbox-window-manager -use_titlebar no 2>/dev/null & exec "$@"' sh "$@"

@@ -45,20 +45,14 @@ Public Class MiseAJourTests
                  End Sub)
     End Sub
 
-    ' un démarrage suivant du programme, sur son propre fil
+    ' un démarrage suivant du programme : une autre fenêtre principale, sur le fil du programme (un second fil
+    ' d'interface fait planter Mono)
     Private Shared Function Lancer() As Form1
         Dim g As Form1 = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Dim f1 As New Form1
-                                          AddHandler f1.Shown, Sub() g = f1
-                                          Application.Run(f1)
-                                      End Sub) With {.IsBackground = True}
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start()
-        Dim fin As Date = Now.AddSeconds(60)
-        While g Is Nothing AndAlso Now < fin
-            Threading.Thread.Sleep(100)
-        End While
+        Sur(Sub()
+                g = New Form1
+                g.Show()
+            End Sub)
         ' sans gestionnaire de fenêtres (Xvfb), Mono n'active pas la fenêtre : le test le fait à sa place
         g.Invoke(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {EventArgs.Empty}))
         Return g
