@@ -1,6 +1,5 @@
 ' Surveillance d'une installation : Button1 relève l'état avant, Button13 l'état après, compare et nomme
 ' l'image (Form9) ; la page Désinstallation la relit (Button20, Form2) et supprime ce qui est coché (Form7).
-Imports System.Threading
 
 Public Class InstallationTests
     Implements IDisposable

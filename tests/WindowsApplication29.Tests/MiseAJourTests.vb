@@ -2,7 +2,6 @@
 ' WebClient joint par http_proxy ; sortie (Button9) pendant une surveillance et reprise au démarrage suivant.
 ' Le programme partagé ne doit pas finir : chaque démarrage suivant est une autre Form1 du même processus, sur
 ' le même PC (dossier machine, registre).
-Imports System.Reflection
 Public Class MiseAJourTests
     Private Shared ReadOnly Prog As String = Application.StartupPath
     Private Const Port As Integer = 18415
@@ -53,8 +52,11 @@ Public Class MiseAJourTests
                 g = New Form1
                 g.Show()
             End Sub)
-        ' sans gestionnaire de fenêtres (Xvfb), Mono n'active pas la fenêtre : le test le fait à sa place
-        g.Invoke(Sub() GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {EventArgs.Empty}))
+        ' le gestionnaire de fenêtres l'active (Form1_Activated reprend la surveillance) : attendre qu'il l'ait fait
+        Dim fin As Date = Now.AddSeconds(10)
+        While Not CBool(g.Invoke(Function() Form.ActiveForm Is g)) AndAlso Now < fin
+            Threading.Thread.Sleep(100)
+        End While
         Return g
     End Function
 
@@ -136,6 +138,7 @@ Public Class MiseAJourTests
         Assert.Equal(Application.ExecutablePath, Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue("HD Observer"))
         Assert.IsType(Of String())(Registry.CurrentUser.OpenSubKey("Software\VeldeVia\HD Observer").GetValue("envmod"))
         Dim h As Form1 = Lancer()
+        Attendre(h, 1)
         h.Invoke(Sub() Assert.Equal({"---- - c:\reprise\avant.txt"}, h.ListBox5.Items.Cast(Of String)))
         File.WriteAllText("c:\reprise\après.txt", "b")
         Attendre(h, 2)

@@ -1,4 +1,3 @@
-Imports System.Threading
 Imports System.Reflection
 
 ' Section "Options" : sauvegarde et rétablissement, valeurs par défaut, grille du scan et estimation, lecteurs

@@ -2,8 +2,6 @@
 ' démarre ces tests ; Form1 tourne ici sur son propre fil, et Répondeur répond aux fenêtres modales comme
 ' l'utilisateur : Form5 par Continuer (pendant l'essai), Form12 et Form14 par OK, un message par OK,
 ' sauf si le test a mis sa propre réponse dans Réponses.
-Imports System.Threading
-Imports System.Collections.Generic
 
 ' un seul programme par série de tests : les tests passent l'un après l'autre
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>

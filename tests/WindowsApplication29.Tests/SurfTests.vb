@@ -15,9 +15,6 @@ Public Class SurfTests
                 F.CheckBox14.Checked = registre
                 F.CheckBox12.Checked = registre
                 F.ListView20.Items.Clear()
-                ' sans gestionnaire de fenêtres Form1 n'est jamais activée : firstone reste 1 et surveiller
-                ' garderait les lignes de la surveillance d'avant
-                F.ListBox5.Items.Clear()
             End Sub)
     End Sub
 

@@ -1,4 +1,3 @@
-Imports System.Threading
 ' Disk Watcher : surveiller un dossier de c:, arrêter (nom, .dat4, règles d'interdiction), relire l'enregistrement
 Public Class SurveillanceTests
 
@@ -26,9 +25,6 @@ Public Class SurveillanceTests
                 F.CheckedListBox27.SetItemChecked(3, False)
                 F.Button95.PerformClick()
                 F.Button115.PerformClick()
-                ' sans gestionnaire de fenêtres, Form1 n'est jamais activée : Form1_Activated ne remet pas
-                ' firstone à 0 et surveillerW garderait les lignes de la surveillance d'avant
-                F.ListView4.Items.Clear()
             End Sub)
         Return d
     End Function

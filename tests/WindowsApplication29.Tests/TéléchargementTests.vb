@@ -1,4 +1,3 @@
-Imports System.Threading
 
 ' Section "Download" : surveillance d'une session de téléchargement et lecture de ses enregistrements
 Public Class TéléchargementTests
