@@ -12,11 +12,6 @@ prog="$m/c:/Program Files/WindowsApplication29"
 profil="$m/c:/Documents and Settings/User"
 mkdir -p "$prog" "$profil/Desktop" "$profil/Start Menu/Programs" "$profil/My Documents" \
 	"$m/c:/Documents and Settings/All Users/Start Menu/Programs" "$m/c:/windows/system32/config"
-# the web browser (Internet Explorer, which the program starts by its usual path, "C:" as typed): a stand-in
-# that only takes the address, since no web is here
-ie="$m/c:/Program Files/Internet Explorer"; mkdir -p "$ie"; ln -sfn c: "$m/C:"
-printf '#!/bin/sh\n# stand-in for Internet Explorer: started with an address, shows nothing\nexit 0\n' > "$ie/IEXPLORE.EXE"
-chmod +x "$ie/IEXPLORE.EXE"
 while [ $# -gt 0 ] && [ "$1" != -- ]; do cp -r "$1"/. "$prog"/; shift; done
 [ "$1" = -- ] && shift
 cp "$ici"/bin/lib*.so "$prog"/

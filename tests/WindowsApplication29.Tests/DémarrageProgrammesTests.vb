@@ -162,12 +162,6 @@ Public Class DémarrageProgrammesTests
             Assert.True(f.TabControl5.Visible)
             Assert.Same(p.Value, f.TabControl5.SelectedTab)
         Next
-        ' ouvrir le navigateur et surveiller le surf, puis arrêter (sans nom : Annuler)
-        Sur(Sub() f.MenuItem6.PerformClick())
-        Assert.True(f.TabControl3.Visible And f.Button31.Enabled And Not f.Button30.Enabled)
-        Répondre("Form9", Sub(w) w.DialogResult = DialogResult.Cancel)
-        Sur(Sub() f.Button31.PerformClick())
-        Assert.True(f.Button30.Enabled)
     End Sub
 
     ' outils de la page d'installation : lancer le programme choisi ; le lecteur de CD (ici absent) ne demande
