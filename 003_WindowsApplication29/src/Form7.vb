@@ -1,4 +1,4 @@
-''' <summary>
+﻿''' <summary>
 ''' Liste "Suppression" : ListBox4 les lignes de registre ("key : HKEY_...\clé" ou
 ''' "val : HKEY_...\clé\valeur"), ListBox5 les chemins de fichiers. Button1 supprime après
 ''' confirmation et signale ce qui reste.
@@ -52,8 +52,13 @@ Public Class Form7
         Next
         For Each f As String In ListBox5.Items
             Try
-                IO.File.SetAttributes(f, IO.FileAttributes.Normal)
-                IO.File.Delete(f)
+                ' un dossier apparu pendant la surveillance part avec son contenu
+                If IO.Directory.Exists(f) Then
+                    IO.Directory.Delete(f, True)
+                Else
+                    IO.File.SetAttributes(f, IO.FileAttributes.Normal)
+                    IO.File.Delete(f)
+                End If
             Catch ex As Exception
             End Try
             If IO.File.Exists(f) Or IO.Directory.Exists(f) Then echecs &= vbCr & f

@@ -2,7 +2,8 @@ Public Class FenêtresTests
     ' la clé des réglages que Form1_Load lit
     Private Const Réglages As String = "Software\VeldeVia\HD Observer"
 
-    ' Form7 (ici par Button110) supprime après confirmation la clé, la valeur et le fichier qu'il liste
+    ' Form7 (ici par Button110) supprime après confirmation la clé, la valeur, le fichier et le dossier (avec son
+    ' contenu) qu'il liste
     <Fact>
     Public Sub Form7SupprimeCeQuIlListe()
         Dim f As Form1 = Démarrer()
@@ -12,11 +13,15 @@ Public Class FenêtresTests
         Directory.CreateDirectory("c:/essai7")
         File.WriteAllText("c:/essai7/a.txt", "a")
         File.SetAttributes("c:/essai7/a.txt", FileAttributes.ReadOnly)
+        Directory.CreateDirectory("c:/essai7/dossier")
+        File.WriteAllText("c:/essai7/dossier/b.txt", "b")
         Sur(Sub()
                 f.CheckedListBox19.Items.Add("key : HKEY_CURRENT_USER\Software\Essai7\Sous", True)
                 f.CheckedListBox19.Items.Add(vbLf & "val : HKEY_CURRENT_USER\Software\Essai7\v1", True)
                 f.ListView5.Items.Add("a.txt").SubItems.Add("c:\essai7\a.txt")
+                f.ListView5.Items.Add("dossier").SubItems.Add("c:\essai7\dossier")
                 f.ListView5.Items(0).Checked = True
+                f.ListView5.Items(1).Checked = True
             End Sub)
         Répondre("Form7", Sub(w) w.BeginInvoke(New Action(AddressOf CType(w, Form7).Button1.PerformClick)))
         RépondreMsg(True)
@@ -29,6 +34,7 @@ Public Class FenêtresTests
         Assert.Equal({"v2"}, cle.GetValueNames())
         Assert.Empty(cle.GetSubKeyNames())
         Assert.False(File.Exists("c:/essai7/a.txt"))
+        Assert.False(Directory.Exists("c:/essai7/dossier"))
         Sur(Sub()
                 f.CheckedListBox19.Items.Clear()
                 f.ListView5.Items.Clear()
