@@ -12,6 +12,7 @@ Public Module Programme
     Public Réponses As New Dictionary(Of String, Queue(Of Action(Of Form)))
     Public Vus As New List(Of String)
     Private ReadOnly verrou As New Object
+    Private ui As Thread
 
     Public Sub Répondre(ByVal nom As String, ByVal réponse As Action(Of Form))
         SyncLock verrou
@@ -32,19 +33,35 @@ Public Module Programme
         Directory.SetCurrentDirectory(p.Substring(0, p.IndexOf("/c:/")))
         Dim r As New Thread(AddressOf Répondeur) With {.IsBackground = True}
         r.Start()
-        Dim ui As New Thread(Sub()
-                                 Dim f1 As New Form1
-                                 AddHandler f1.Shown, Sub() F = f1
-                                 Application.Run(f1)
-                             End Sub) With {.IsBackground = True}
+        ui = New Thread(Sub()
+                            Dim f1 As New Form1
+                            AddHandler f1.Shown, Sub() F = f1
+                            Application.Run(f1)
+                        End Sub) With {.IsBackground = True}
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, AddressOf Finir
         Dim fin As Date = Now.AddSeconds(120)
         While F Is Nothing AndAlso Now < fin AndAlso ui.IsAlive
             Thread.Sleep(100)
         End While
         Return F
     End Function
+
+    ' les tests finis, avant la sortie du lanceur : les fenêtres sont fermées et libérées sur leur fil, et ce fil
+    ' finit (sinon Mono l'interrompt en pleine peinture et finalise des contrôles vivants, et le lanceur rend 1)
+    Private Sub Finir(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            F.Invoke(Sub()
+                         For Each w As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                             w.Dispose()
+                         Next
+                         Application.ExitThread()
+                     End Sub)
+        Catch
+        End Try
+        ui.Join(10000)
+    End Sub
 
     ' exécute sur le fil de Form1 et attend la fin (les fenêtres modales ouvertes entre-temps sont répondues)
     Public Sub Sur(ByVal a As Action)
