@@ -128,9 +128,9 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
 
             End If
-            ' The startup entry is rewritten with the current executable path on every close while
+            ' The resume entry is rewritten with the current executable path on every close while
             ' quoi is positive.
-            Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").SetValue("HD Observer", Application.ExecutablePath)
+            Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("RunOnce").SetValue("HD Observer", Application.ExecutablePath)
         Else
             ' GetValue returns Nothing when the value is absent, and Nothing <> "" is False here,
             ' so DeleteValue runs only for an existing non-empty value.
