@@ -384,7 +384,8 @@ Partial Public Class Form1
         Me.OpenFileDialog1.InitialDirectory = Mid(System.Environment.GetFolderPath(System.Environment.SpecialFolder.System), 1, 1) & ":\"
         Me.OpenFileDialog1.Filter = lng(391)
 
-        Me.OpenFileDialog1.ShowDialog()
+        ' Cancel launches nothing, whatever file was picked before.
+        If Me.OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         ' An empty file name launches nothing.
         If Me.OpenFileDialog1.FileName = "" Then
