@@ -13,9 +13,9 @@ Partial Public Class Form1
         If CheckedListBox1.Visible Then
             Dim k, isc, n, i As Object
             k = 0
-            ' n and isc are upper bounds, not counts. A count of zero gives -1, which makes items
-            ' a zero-length array and stops any loop bounded by that value from running.
+            ' n and isc are upper bounds, not counts. With nothing checked, every entry is checked.
             n = CheckedListBox1.CheckedItems.Count - 1
+            If n < 0 Then tout2() : Exit Sub
             isc = CheckedListBox1.Items.Count - 1
             Dim items(n) As Object
             ' The checked indices are copied before any SetItemChecked call. CheckedIndices
@@ -110,6 +110,7 @@ Partial Public Class Form1
     Private Sub inverse14()
         Dim i As Object, k = 0
         Dim n = CheckedListBox19.CheckedItems.Count - 1
+        If n < 0 Then tout14() : Exit Sub
         Dim isc = CheckedListBox19.Items.Count - 1
         Dim items(n) As Object
         For Each i In CheckedListBox19.CheckedIndices
@@ -143,6 +144,7 @@ Partial Public Class Form1
                 k = k + 1
             Next
             For i = 0 To isc
+                If n < 0 Then CheckedListBox4.SetItemChecked(i, True)
                 For k = 0 To n
                     If CheckedListBox4.Items.IndexOf(CheckedListBox4.Items(i)) <> items(k) Then
                         CheckedListBox4.SetItemChecked(i, True)
@@ -179,6 +181,7 @@ Partial Public Class Form1
                 k = k + 1
             Next
             For i = 0 To isc
+                If n < 0 Then CheckedListBox4.SetItemChecked(i, True)
                 For k = 0 To n
                     If CheckedListBox4.Items.IndexOf(CheckedListBox4.Items(i)) <> items(k) Then
                         CheckedListBox4.SetItemChecked(i, True)

@@ -90,6 +90,24 @@ Public Class JointuresTests
             End Sub)
     End Sub
 
+    ' inverser sans rien de coché coche tout : installations (Button60), téléchargements (Button92), Disk Watcher (Button109)
+    <Fact>
+    Public Sub InverserSansRienDeCochéCocheTout()
+        Sur(Sub()
+                For Each c In {New With {.Section = F.Button4, .Onglets = F.TabControl1, .Page = F.TabPage3, .Liste = F.CheckedListBox1, .Inverser = F.Button60},
+                               New With {.Section = F.Button3, .Onglets = F.TabControl2, .Page = F.TabPage5, .Liste = F.CheckedListBox4, .Inverser = F.Button92},
+                               New With {.Section = F.Button8, .Onglets = F.TabControl6, .Page = F.TabPage19, .Liste = F.CheckedListBox19, .Inverser = F.Button109}}
+                    c.Section.PerformClick()
+                    c.Onglets.SelectedTab = c.Page
+                    c.Liste.Items.Clear()
+                    c.Liste.Items.AddRange({"key : a", "key : b"})
+                    c.Inverser.PerformClick()
+                    Assert.Equal(2, c.Liste.CheckedItems.Count)
+                    c.Liste.Items.Clear()
+                Next
+            End Sub)
+    End Sub
+
     ' "Extraire" des installations (Button26) : les champs de la ligne modifiée dans les deux vues
     <Fact>
     Public Sub ExtraireMontreLesDonnéesDuRegistreDeLInstallation()
