@@ -94,11 +94,13 @@ Public Class JointuresTests
     <Fact>
     Public Sub InverserSansRienDeCochéCocheTout()
         Sur(Sub()
-                For Each c In {New With {.Section = F.Button4, .Onglets = F.TabControl1, .Page = F.TabPage3, .Liste = F.CheckedListBox1, .Inverser = F.Button60},
-                               New With {.Section = F.Button3, .Onglets = F.TabControl2, .Page = F.TabPage5, .Liste = F.CheckedListBox4, .Inverser = F.Button92},
-                               New With {.Section = F.Button8, .Onglets = F.TabControl6, .Page = F.TabPage19, .Liste = F.CheckedListBox19, .Inverser = F.Button109}}
+                For Each c In {New With {.Section = F.Button4, .Onglets = F.TabControl1, .Page = F.TabPage3, .Vue = F.ComboBox6, .Liste = F.CheckedListBox1, .Inverser = F.Button60},
+                               New With {.Section = F.Button3, .Onglets = F.TabControl2, .Page = F.TabPage5, .Vue = F.ComboBox7, .Liste = F.CheckedListBox4, .Inverser = F.Button92},
+                               New With {.Section = F.Button8, .Onglets = F.TabControl6, .Page = F.TabPage19, .Vue = F.ComboBox4, .Liste = F.CheckedListBox19, .Inverser = F.Button109}}
                     c.Section.PerformClick()
                     c.Onglets.SelectedTab = c.Page
+                    c.Vue.SelectedIndex = 1
+                    c.Vue.SelectedIndex = 0
                     c.Liste.Items.Clear()
                     c.Liste.Items.AddRange({"key : a", "key : b"})
                     c.Inverser.PerformClick()
