@@ -18,6 +18,8 @@ Partial Public Class Form1
         Dim iFolder2, folder1 As String
         Dim x2 As Object
         folder1 = TreeView1.SelectedNode.FullPath
+        ' A drive root, such as "C:", changes no list.
+        If Len(folder1) <= 2 Then Exit Sub
 
         ' Each visible list is handled in turn, so more than one list can receive the same folder.
         If ListBox3.Visible = True Then
@@ -54,8 +56,7 @@ Partial Public Class Form1
                 ListBox3.Items.Remove(iFolder2)
             Next
             ListBox4.Items.Clear()
-            ' Paths of two characters or fewer, such as "C:", are not added, although overlapping
-            ' entries have already been removed.
+            ' Paths of two characters or fewer, such as "C:", are not added.
             If Len(TreeView1.SelectedNode.FullPath) > 2 Then ListBox3.Items.Add(folder1)
         End If
 
@@ -197,19 +198,19 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub CheckedListBox2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckedListBox2_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox2.MouseUp
         estim()
     End Sub
 
-    Private Sub CheckedListBox3_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckedListBox3_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox3.MouseUp
         estim()
     End Sub
 
-    Private Sub CheckedListBox5_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckedListBox5_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox5.MouseUp
         estim()
     End Sub
 
-    Private Sub CheckedListBox6_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CheckedListBox6_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckedListBox6.MouseUp
         estim()
     End Sub
 

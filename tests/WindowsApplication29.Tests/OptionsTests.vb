@@ -176,6 +176,9 @@ Public Class OptionsTests
                     F.TreeView1.SelectedNode = d
                     DoubleClic(F.TreeView1)
                 Next
+                ' la racine du lecteur ne change rien
+                F.TreeView1.SelectedNode = c
+                DoubleClic(F.TreeView1)
                 F.ListBox6.SelectedItem = "c:\zopt\garde"
                 F.Button40.PerformClick()
             End Sub)
