@@ -128,9 +128,8 @@ Partial Public Class Form1
             ListView7.Visible = False
 
         End If
-        ' This runs Button119's Click handler as if it were clicked, after the matching list has
-        ' been made visible.
-        Button119.PerformClick()
+        ' Refreshes the lists after the matching list has been made visible.
+        progdemref()
     End Sub
 
     Private Sub ListView7_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles ListView7.ItemCheck
