@@ -503,6 +503,11 @@ Partial Public Class Form1
         ' While frm3op is set, no second Form3 is opened.
         If frm3op Then Exit Sub
         Dim f3 As New Form3
+        ' Its "Mise à jour" leads to the update page, as from Button48 (apropxx), and fth ends with it.
+        AddHandler f3.Closed, Sub()
+                                  If fth Then Me.Show() : Me.Activate() : Button5.PerformClick() : TabControl4.SelectedTab = TabPage9
+                                  fth = False
+                              End Sub
         f3.Show()
 
 

@@ -122,7 +122,8 @@ Public Class DémarrageProgrammesTests
         Assert.Equal(3, valeurs.Count)
     End Sub
 
-    ' A propos : Button48 (modal) mène à la page de mise à jour ; le menu de l'icône l'ouvre non modal, une fois
+    ' A propos : Button48 (modal) mène à la page de mise à jour ; le menu de l'icône l'ouvre non modal, une fois,
+    ' et y mène aussi
     <Fact>
     Public Sub APropos()
         Dim f As Form1 = Démarrer()
@@ -141,8 +142,14 @@ Public Class DémarrageProgrammesTests
         Assert.True(frm3op)
         Dim ouvertes As Form3() = Application.OpenForms.OfType(Of Form3).ToArray()
         Assert.Single(ouvertes)
-        Sur(Sub() ouvertes(0).Button2.PerformClick())
+        Sur(Sub()
+                f.MenuItem16.PerformClick()
+                ouvertes(0).Button1.PerformClick()
+            End Sub)
         Assert.False(frm3op)
+        Assert.True(f.TabControl4.Visible)
+        Assert.Same(f.TabPage9, f.TabControl4.SelectedTab)
+        Assert.False(fth)
     End Sub
 
     ' le menu de l'icône : cacher/montrer la fenêtre, chaque page des options
@@ -171,7 +178,6 @@ Public Class DémarrageProgrammesTests
         Dim f As Form1 = Démarrer()
         File.WriteAllText("c:/lance.sh", "#!/bin/sh" & vbLf & "touch lancé" & vbLf)
         Diagnostics.Process.Start("chmod", "+x c:/lance.sh").WaitForExit()
-        Répondre("msg", Sub(w) w.DialogResult = DialogResult.Cancel)
         Dim n As Integer = Vus.Count
         Sur(Sub()
                 f.Button4.PerformClick()
