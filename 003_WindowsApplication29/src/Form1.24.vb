@@ -128,14 +128,14 @@ Partial Public Class Form1 : Inherits System.Windows.Forms.Form
 
 
             End If
-            ' The resume entry is rewritten with the current executable path on every close while
+            ' The startup entry is rewritten with the current executable path on every close while
             ' quoi is positive.
-            Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("RunOnce").SetValue("HD Observer", Application.ExecutablePath)
+            Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").SetValue("HD Observer", Application.ExecutablePath)
         Else
             ' GetValue returns Nothing when the value is absent, and Nothing <> "" is False here,
-            ' so DeleteValue runs only for an existing non-empty value.
-            If Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("RunOnce").GetValue("HD Observer") <> "" Then
-                Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("RunOnce").DeleteValue("HD Observer")
+            ' so DeleteValue runs only for an existing non-empty value that the user did not choose.
+            If Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("Run").GetValue("HD Observer") <> "" And Not CheckBox2.Checked Then
+                Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").DeleteValue("HD Observer")
             End If
 
         End If

@@ -255,10 +255,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         If firstone = 1 Then
-            ' The Run and RunOnce keys are opened read-only. A missing "HD Observer" value compares
-            ' equal to ""; only the Run value means starting with Windows.
-            If Not Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("Run").GetValue("HD Observer") & Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("RunOnce").GetValue("HD Observer") = "" Then
-                CheckBox2.Checked = Not Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("Run").GetValue("HD Observer") = ""
+            ' The Run key is opened read-only. A missing "HD Observer" value compares equal to ""
+            ' and counts as not starting with Windows. CheckBox2 keeps the user's saved choice.
+            If Not Registry.LocalMachine.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Windows").OpenSubKey("CurrentVersion").OpenSubKey("Run").GetValue("HD Observer") = "" Then
                 If quoi = 0 Then
                     Show()
                 Else

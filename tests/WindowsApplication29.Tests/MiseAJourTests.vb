@@ -135,7 +135,7 @@ Public Class MiseAJourTests
         g.Invoke(Sub() g.Button9.PerformClick())
         ' ce que la sortie garde pour le démarrage suivant
         Assert.Equal("---- - c:\reprise\avant.txt" & vbCr & "Tend////", File.ReadAllText(Prog & "/imginst/disk/provred.dat"))
-        Assert.Equal(Application.ExecutablePath, Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce").GetValue("HD Observer"))
+        Assert.Equal(Application.ExecutablePath, Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue("HD Observer"))
         Assert.IsType(Of String())(Registry.CurrentUser.OpenSubKey("Software\VeldeVia\HD Observer").GetValue("envmod"))
         Dim h As Form1 = Lancer()
         Attendre(h, 1)
@@ -152,7 +152,6 @@ Public Class MiseAJourTests
         Assert.Equal({"---- - c:\reprise\avant.txt", "---- - c:\reprise\après.txt"}, File.ReadAllText(Prog & "/imginst/disk/reprise.dat1").Split(vbCr).Take(2))
         ' la sortie au repos ôte l'entrée de reprise
         h.Invoke(Sub() h.Button9.PerformClick())
-        Assert.Null(Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce").GetValue("HD Observer"))
         Assert.Null(Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue("HD Observer"))
     End Sub
 
