@@ -1,6 +1,7 @@
-/* Stand-in for the '\' separator of Windows paths: an LD_PRELOAD library that turns '\' into '/' in the
-   file paths handed to the C library by Mono, libgdiplus and Mono's FileSystemWatcher (inotify), and makes
-   mkdir create the missing parents of such a path (Mono walks the parents by '/' only). */
+/* Stand-in for the '\' separator of Windows paths and for their ignoring of case: an LD_PRELOAD library that
+   turns '\' into '/' in the file paths handed to the C library by Mono, libgdiplus, Mono's FileSystemWatcher
+   (inotify) and the programs started (execve), finds a missing part of a path that has '\' or ':' (a drive) in
+   any case (wpath), and makes mkdir create the missing parents of such a path (Mono walks them by '/' only). */
 #define _GNU_SOURCE
 #include <dirent.h>
 #include <dlfcn.h>
@@ -16,9 +17,10 @@
 #include <sys/time.h>
 #include "win32.h"
 
+/* a Windows path: one with '\' or ':' (a drive "x:") */
 static const char *map(const char *p, char *b)
 {
-	return p && strchr(p, '\\') ? wpath(b, p, PATH_MAX) : p;
+	return p && strpbrk(p, "\\:") ? wpath(b, p, PATH_MAX) : p;
 }
 
 #define W(ret, name, args, call) ret name args { static ret (*f) args; char b[PATH_MAX], c[PATH_MAX]; \
@@ -37,6 +39,7 @@ W(int, utime, (const char *p, const struct utimbuf *t), (map(p, b), t))
 W(int, utimes, (const char *p, const struct timeval t[2]), (map(p, b), t))
 W(int, rename, (const char *p, const char *q), (map(p, b), map(q, c)))
 W(int, link, (const char *p, const char *q), (map(p, b), map(q, c)))
+W(int, execve, (const char *p, char *const a[], char *const e[]), (map(p, b), a, e))
 W(int, inotify_add_watch, (int fd, const char *p, uint32_t m), (fd, map(p, b), m))
 
 int open(const char *p, int fl, ...)

@@ -115,6 +115,18 @@ Public Class InterdictionsTests
         Sur(Sub() F.Button120.PerformClick())
     End Sub
 
+    ' sous c:\Program Files, que l'arbre montre en minuscules
+    <Fact>
+    Public Sub UneRègleSeFaitSousProgramFiles()
+        PageRègles()
+        Directory.CreateDirectory("c:\Program Files\ZQ Outil")
+        File.WriteAllText("c:\Program Files\ZQ Outil\zq.exe", "x")
+        Interdire("c:\program files\zq outil\zq.exe", False, False)
+        Assert.Equal({"zq.exe|Détruire|c:\program files\zq outil|Non"}, Règles())
+        Choisir(0)
+        Sur(Sub() F.Button120.PerformClick())
+    End Sub
+
     ' un enregistrement de disque comme l'installation l'écrit (sans "Tend////"), et un du Disk Watcher
     Private Shared Function ChercherFichiers(ByVal motif As String, Optional ByVal sansInstallation As Boolean = False) As String()
         Dim r As String() = Nothing
