@@ -2,8 +2,9 @@
 # Stand-in for the Windows PC: lays out the machine folder DIR (drive c: is DIR/c:, HKLM in
 # c:\windows\system32\config, HKCU in the user's profile), seeds the registry keys that Windows and
 # Internet Explorer hold (only those missing), installs the files of each SRC folder given before "--"
-# into c:\Program Files\WindowsApplication29 with the DLL stand-ins beside them, then runs CMD in DIR
-# with the preload library (under xvfb-run -a, with a window manager, when there is no display).
+# into c:\Program Files\WindowsApplication29 with the DLL stand-ins beside them and the outside programs
+# that it starts (program.sh), then runs CMD in DIR with the preload library (under xvfb-run -a, with a
+# window manager, when there is no display).
 # usage: machine.sh DIR [SRC...] [-- CMD...]
 set -e
 ici=$(cd "$(dirname "$0")" && pwd)
@@ -15,6 +16,13 @@ mkdir -p "$prog" "$profil/Desktop" "$profil/Start Menu/Programs" "$profil/My Doc
 while [ $# -gt 0 ] && [ "$1" != -- ]; do cp -r "$1"/. "$prog"/; shift; done
 [ "$1" = -- ] && shift
 cp "$ici"/bin/lib*.so "$prog"/
+a="c:/Program Files"
+for p in "$a/Internet Explorer/IEXPLORE.EXE" c:/windows/control.exe c:/windows/system32/rundll32.exe \
+	"$a/WindowsApplication29/Liveaction.exe" "$a/WindowsApplication29/Liveaction2.exe"; do
+	[ -e "$m/$p" ] || install -D "$ici/program.sh" "$m/$p"
+done
+# the system folder, where Windows finds a program named alone, on the PATH by a name without ':' (its separator)
+ln -sfn c:/windows/system32 "$m/system32"
 
 # cle RACINE CLE NOM=VALEUR... : writes the key (Mono's registry layout) when it has no values yet
 cle() {
@@ -40,7 +48,7 @@ cle "$hklm" "$u\\VLC media player" 'DisplayName=VLC media player 0.8.6' 'Uninsta
 
 [ $# -gt 0 ] || exit 0
 cd "$m"
-export HOME="$profil" MONO_REGISTRY_PATH="$m/c:/windows/system32/config" MONO_IOMAP=all LD_PRELOAD="$ici/bin/winpath.so" \
+export PATH="$m/system32:$PATH" HOME="$profil" MONO_REGISTRY_PATH="$m/c:/windows/system32/config" MONO_IOMAP=all LD_PRELOAD="$ici/bin/winpath.so" \
 	USERPROFILE='c:\Documents and Settings\User' ALLUSERSPROFILE='c:\Documents and Settings\All Users' \
 	XDG_DESKTOP_DIR='c:\Documents and Settings\User\Desktop'
 [ -n "$DISPLAY" ] && exec "$@"

@@ -35,14 +35,18 @@ Public Class MiseAJourTests
         Return d.ToShortDateString() & "-" & d.ToString("HHmm")
     End Function
 
-    Private Shared Sub Vérifier(ByVal g As Form1)
+    ' les étapes montrées (ListBox9), lues avant que le programme ne se ferme pour son programme de mise à jour
+    Private Shared Function Vérifier(ByVal g As Form1) As String()
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & Port)
+        Dim étapes As String() = Nothing
         g.Invoke(Sub()
                      g.Button5.PerformClick()
                      g.TabControl4.SelectedTab = g.TabPage9
                      g.Button38.PerformClick()
+                     étapes = g.ListBox9.Items.Cast(Of String).ToArray()
                  End Sub)
-    End Sub
+        Return étapes
+    End Function
 
     ' un démarrage suivant du programme : une autre fenêtre principale, sur le fil du programme (un second fil
     ' d'interface fait planter Mono)
@@ -76,18 +80,15 @@ Public Class MiseAJourTests
                 b.Save(Srv() & "imgmaj/boutonquitnk4.jpg", Drawing.Imaging.ImageFormat.Jpeg)
             End Using
             Dim g As Form1 = Lancer()
-            ' son dernier pas lance le programme de mise à jour du fabricant (Liveaction2.exe), absent ici
-            Dim ex As Exception = Assert.ThrowsAny(Of Exception)(Sub() Vérifier(g))
-            Assert.IsType(Of FileNotFoundException)(ex.InnerException)
-            Assert.Contains("Shell", ex.InnerException.StackTrace)
+            ' son dernier pas lance le programme de mise à jour du fabricant (Liveaction2.exe), et le programme se ferme
+            Assert.Equal(lng(582) & "...", Vérifier(g).Last())
+            Assert.True(g.IsDisposed)
             Assert.True(File.Exists(Prog & "/tempfl/boutonquitnk4.jpg"))
-            g.Invoke(Sub() g.Button9.PerformClick())
             Dim h As Form1 = Lancer()
             Assert.Equal(File.ReadAllBytes(Srv() & "imgmaj/boutonquitnk4.jpg"), File.ReadAllBytes(Prog & "/boutonquitnk4.jpg"))
             Assert.Empty(Directory.GetFiles(Prog & "/tempfl"))
             ' la vérification suivante ne trouve rien de nouveau
-            Vérifier(h)
-            h.Invoke(Sub() Assert.Equal({lng(579) & "...", lng(217) & "...", lng(581) & "...", lng(218) & "..."}, h.ListBox9.Items.Cast(Of String)))
+            Assert.Equal({lng(579) & "...", lng(217) & "...", lng(581) & "...", lng(218) & "..."}, Vérifier(h))
             h.Invoke(Sub() h.Button9.PerformClick())
         Finally
             p.Kill()
@@ -111,7 +112,7 @@ Public Class MiseAJourTests
             Vérifier(F)
             Assert.Equal({"msg", "msg"}, Vus.Skip(n))
             File.WriteAllText(Srv() & "imgmaj/nouveau.dat", "n")
-            Assert.ThrowsAny(Of Exception)(Sub() Vérifier(F))
+            Assert.Equal(lng(582) & "...", Vérifier(Lancer()).Last())
             Assert.Equal("n", File.ReadAllText(Prog & "/tempfl/nouveau.dat"))
         Finally
             p.Kill()

@@ -126,6 +126,19 @@ Public Class SurfTests
             End Sub)
     End Sub
 
+    ' le menu de l'icône : ouvrir le navigateur (Internet Explorer, par son chemin sans guillemets) puis surveiller
+    <Fact>
+    Public Sub LeMenuDeLIcôneOuvreLeNavigateurPuisSurveilleLeSurf()
+        Préparer(False)
+        Sur(Sub() F.MenuItem6.PerformClick())
+        Assert.True(F.TabControl3.Visible And F.Button31.Enabled And Not F.Button30.Enabled)
+        File.WriteAllText("c:\surf\menu.htm", "x")
+        Attendre(Function() F.ListBox5.Items.Contains("---- - c:\surf\menu.htm"))
+        Assert.Contains("---- - c:\surf\menu.htm", F.ListBox5.Items.Cast(Of String))
+        Arrêter(Nothing)
+        Assert.True(F.Button30.Enabled)
+    End Sub
+
     ' page de démarrage : inchangée (pas de question), changée et gardée, changée et rétablie
     <Theory>
     <InlineData(False, False)>
