@@ -2,9 +2,9 @@
 # Stand-in for the Windows PC: lays out the machine folder DIR (drive c: is DIR/c:, HKLM in
 # c:\windows\system32\config, HKCU in the user's profile), seeds the registry keys that Windows and
 # Internet Explorer hold (only those missing), installs the files of each SRC folder given before "--"
-# into c:\Program Files\WindowsApplication29 with the DLL stand-ins beside them and the outside programs
-# that it starts (program.sh), then runs CMD in DIR with the preload library (under xvfb-run -a, with a
-# window manager, when there is no display).
+# into c:\Program Files\WindowsApplication29 (those missing or newer there: the program keeps what it
+# changed) with the DLL stand-ins beside them and the outside programs that it starts (program.sh), then
+# runs CMD in DIR with the preload library (under xvfb-run -a, with a window manager, when there is no display).
 # usage: machine.sh DIR [SRC...] [-- CMD...]
 set -e
 ici=$(cd "$(dirname "$0")" && pwd)
@@ -13,7 +13,7 @@ prog="$m/c:/Program Files/WindowsApplication29"
 profil="$m/c:/Documents and Settings/User"
 mkdir -p "$prog" "$profil/Desktop" "$profil/Start Menu/Programs" "$profil/My Documents" \
 	"$m/c:/Documents and Settings/All Users/Start Menu/Programs" "$m/c:/windows/system32/config"
-while [ $# -gt 0 ] && [ "$1" != -- ]; do cp -r "$1"/. "$prog"/; shift; done
+while [ $# -gt 0 ] && [ "$1" != -- ]; do cp -ru "$1"/. "$prog"/; shift; done
 [ "$1" = -- ] && shift
 cp "$ici"/bin/lib*.so "$prog"/
 a="c:/Program Files"
