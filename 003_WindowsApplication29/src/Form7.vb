@@ -1,4 +1,4 @@
-﻿''' <summary>
+''' <summary>
 ''' Liste "Suppression" : ListBox4 les lignes de registre ("key : HKEY_...\clé" ou
 ''' "val : HKEY_...\clé\valeur"), ListBox5 les chemins de fichiers. Button1 supprime après
 ''' confirmation et signale ce qui reste.
