@@ -107,7 +107,7 @@ namespace RefEdit {
             try {
                 // This count is taken before any removal, so a value of 1 means the matched helper
                 // is the last one registered.
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 // On an empty list the loop body is skipped entirely.
                 if ((0 < tmp0)) {
@@ -174,7 +174,7 @@ namespace RefEdit {
         public void remove_MouseMove(RefEvents_MouseMoveEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -229,7 +229,7 @@ namespace RefEdit {
         public void remove_MouseDown(RefEvents_MouseDownEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -284,7 +284,7 @@ namespace RefEdit {
         public void remove_KeyUp(RefEvents_KeyUpEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -339,7 +339,7 @@ namespace RefEdit {
         public void remove_KeyPress(RefEvents_KeyPressEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -394,7 +394,7 @@ namespace RefEdit {
         public void remove_KeyDown(RefEvents_KeyDownEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -449,7 +449,7 @@ namespace RefEdit {
         public void remove_Error(RefEvents_ErrorEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -504,7 +504,7 @@ namespace RefEdit {
         public void remove_DropButtonClick(RefEvents_DropButtonClickEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -559,7 +559,7 @@ namespace RefEdit {
         public void remove_DblClick(RefEvents_DblClickEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -614,7 +614,7 @@ namespace RefEdit {
         public void remove_Change(RefEvents_ChangeEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -669,7 +669,7 @@ namespace RefEdit {
         public void remove_BeforeDropOrPaste(RefEvents_BeforeDropOrPasteEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {
@@ -724,7 +724,7 @@ namespace RefEdit {
         public void remove_BeforeDragOver(RefEvents_BeforeDragOverEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = this.m_aEventSinkHelpers.Count;
+                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
                 int tmp1 = 0;
                 if ((0 < tmp0)) {
                     do  {

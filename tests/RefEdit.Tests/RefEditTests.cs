@@ -80,6 +80,7 @@ public class RefEditTests
         provider.remove_Change(change);
         Assert.Empty(control.Sinks);
         Assert.Null(ConnectionPoint(provider));
+        provider.remove_Change(change);
 
         provider.add_Change(change);
         Assert.Single(control.Sinks);
