@@ -9,5 +9,5 @@ xunit="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools
 x=; [ -n "$DISPLAY" ] || x="xvfb-run -a"
 $x mono "$xunit/xunit.console.exe" tests/RefEdit.Tests/bin/Debug/net48/RefEdit.Tests.dll tests/AxRefEdit.Tests/bin/Debug/net48/AxRefEdit.Tests.dll
 m=$(mktemp -d)/machine
-stubs/win32/machine.sh "$m" 003_WindowsApplication29/src/bin/Debug/net48 tests/WindowsApplication29.Tests/bin/Debug/net48 "$xunit" -- \
+stubs/win32/machine.sh "$m" WindowsApplication29/bin/Debug/net48 tests/WindowsApplication29.Tests/bin/Debug/net48 "$xunit" -- \
 	mono "c:/Program Files/WindowsApplication29/xunit.console.exe" "c:/Program Files/WindowsApplication29/WindowsApplication29.Tests.dll" -noshadow -noappdomain
