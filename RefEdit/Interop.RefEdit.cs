@@ -30,31 +30,12 @@ namespace RefEdit {
         /// while helpers are still registered would lose their cookies.
         /// </summary>
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp0 = null;
-            System.Guid tmp1;
-            // The Guid(byte[]) constructor requires exactly 16 bytes. Changing any byte changes
-            // which connection point is looked up.
-            byte[] tmp2 = new byte[16];
-            tmp2[0] = 18;
-            tmp2[1] = 29;
-            tmp2[2] = 210;
-            tmp2[3] = 139;
-            tmp2[4] = 66;
-            tmp2[5] = 236;
-            tmp2[6] = 206;
-            tmp2[7] = 17;
-            tmp2[8] = 158;
-            tmp2[9] = 13;
-            tmp2[10] = 0;
-            tmp2[11] = 170;
-            tmp2[12] = 0;
-            tmp2[13] = 96;
-            tmp2[14] = 2;
-            tmp2[15] = 243;
-            tmp1 = new System.Guid(tmp2);
-            // The result is passed back through an out parameter. The cast below only retypes it.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmp1, out tmp0);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tmp0));
+            System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
+            // The connection point is looked up by the IID of the RefEvents source interface.
+            System.Guid riid = typeof(RefEvents).GUID;
+            // The result is passed back through an out parameter.
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out connectionPoint);
+            this.m_ConnectionPoint = connectionPoint;
             // A fresh list is created here rather than cleared, because the last removal sets the
             // field to null.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -76,19 +57,19 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
                 // The returned cookie identifies this one registration, and Unadvise needs it
                 // later. If Advise throws, no helper is added to the list and the lock is still
                 // released by the finally block.
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
+                this.m_ConnectionPoint.Advise(helper, out cookie);
                 // The cookie is kept on the helper itself, so a remove can unadvise exactly the
                 // registration it made.
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_MouseUpDelegate = handler;
+                helper.m_dwCookie = cookie;
+                helper.m_MouseUpDelegate = handler;
                 // A helper is added to the list only after Advise succeeded, so every helper in
                 // the list has a live cookie.
-                this.m_aEventSinkHelpers.Add(tmp0);
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 // Exit sits in the finally block so the lock is released even when Init or Advise
@@ -107,23 +88,23 @@ namespace RefEdit {
             try {
                 // This count is taken before any removal, so a value of 1 means the matched helper
                 // is the last one registered.
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
                 // On an empty list the loop body is skipped entirely.
-                if ((0 < tmp0)) {
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
                         // Helpers made for other event kinds leave this field null, so the null
                         // check skips them.
-                        if (((tmp2.m_MouseUpDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_MouseUpDelegate)).Equals(handler))) {
+                        if (((helper.m_MouseUpDelegate != null) 
+                                    && helper.m_MouseUpDelegate.Equals(handler))) {
                             // The loop breaks right after removing, so the shift of later indexes
                             // never affects the scan.
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             // While other helpers remain, the connection point stays alive for
                             // them. This applies even when they belong to other event kinds.
-                            if ((tmp0 > 1)) {
+                            if ((count > 1)) {
                             }
                             else {
                                 // Releasing the connection point and nulling both fields returns
@@ -137,9 +118,9 @@ namespace RefEdit {
                             // added more than once.
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -156,12 +137,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_MouseMoveDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_MouseMoveDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -174,16 +155,16 @@ namespace RefEdit {
         public void remove_MouseMove(RefEvents_MouseMoveEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_MouseMoveDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_MouseMoveDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_MouseMoveDelegate != null) 
+                                    && helper.m_MouseMoveDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -192,9 +173,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -211,12 +192,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_MouseDownDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_MouseDownDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -229,16 +210,16 @@ namespace RefEdit {
         public void remove_MouseDown(RefEvents_MouseDownEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_MouseDownDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_MouseDownDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_MouseDownDelegate != null) 
+                                    && helper.m_MouseDownDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -247,9 +228,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -266,12 +247,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_KeyUpDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyUpDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -284,16 +265,16 @@ namespace RefEdit {
         public void remove_KeyUp(RefEvents_KeyUpEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_KeyUpDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_KeyUpDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyUpDelegate != null) 
+                                    && helper.m_KeyUpDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -302,9 +283,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -321,12 +302,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_KeyPressDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyPressDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -339,16 +320,16 @@ namespace RefEdit {
         public void remove_KeyPress(RefEvents_KeyPressEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_KeyPressDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_KeyPressDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyPressDelegate != null) 
+                                    && helper.m_KeyPressDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -357,9 +338,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -376,12 +357,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_KeyDownDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_KeyDownDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -394,16 +375,16 @@ namespace RefEdit {
         public void remove_KeyDown(RefEvents_KeyDownEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_KeyDownDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_KeyDownDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyDownDelegate != null) 
+                                    && helper.m_KeyDownDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -412,9 +393,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -431,12 +412,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_ErrorDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_ErrorDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -449,16 +430,16 @@ namespace RefEdit {
         public void remove_Error(RefEvents_ErrorEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_ErrorDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_ErrorDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_ErrorDelegate != null) 
+                                    && helper.m_ErrorDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -467,9 +448,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -486,12 +467,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_DropButtonClickDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_DropButtonClickDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -504,16 +485,16 @@ namespace RefEdit {
         public void remove_DropButtonClick(RefEvents_DropButtonClickEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_DropButtonClickDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_DropButtonClickDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_DropButtonClickDelegate != null) 
+                                    && helper.m_DropButtonClickDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -522,9 +503,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -541,12 +522,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_DblClickDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_DblClickDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -559,16 +540,16 @@ namespace RefEdit {
         public void remove_DblClick(RefEvents_DblClickEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_DblClickDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_DblClickDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_DblClickDelegate != null) 
+                                    && helper.m_DblClickDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -577,9 +558,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -596,12 +577,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_ChangeDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_ChangeDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -614,16 +595,16 @@ namespace RefEdit {
         public void remove_Change(RefEvents_ChangeEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_ChangeDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_ChangeDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_ChangeDelegate != null) 
+                                    && helper.m_ChangeDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -632,9 +613,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -651,12 +632,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_BeforeDropOrPasteDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_BeforeDropOrPasteDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -669,16 +650,16 @@ namespace RefEdit {
         public void remove_BeforeDropOrPaste(RefEvents_BeforeDropOrPasteEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_BeforeDropOrPasteDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_BeforeDropOrPasteDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_BeforeDropOrPasteDelegate != null) 
+                                    && helper.m_BeforeDropOrPasteDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -687,9 +668,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -706,12 +687,12 @@ namespace RefEdit {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
                 }
-                RefEvents_SinkHelper tmp0 = new RefEvents_SinkHelper();
-                int tmp1 = 0;
-                this.m_ConnectionPoint.Advise(tmp0, out tmp1);
-                tmp0.m_dwCookie = tmp1;
-                tmp0.m_BeforeDragOverDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp0);
+                RefEvents_SinkHelper helper = new RefEvents_SinkHelper();
+                int cookie = 0;
+                this.m_ConnectionPoint.Advise(helper, out cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_BeforeDragOverDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally {
                 System.Threading.Monitor.Exit(this);
@@ -724,16 +705,16 @@ namespace RefEdit {
         public void remove_BeforeDragOver(RefEvents_BeforeDragOverEventHandler handler) {
             System.Threading.Monitor.Enter(this);
             try {
-                int tmp0 = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
-                int tmp1 = 0;
-                if ((0 < tmp0)) {
+                int count = (this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count;
+                int index = 0;
+                if ((0 < count)) {
                     do  {
-                        RefEvents_SinkHelper tmp2 = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[tmp1]));
-                        if (((tmp2.m_BeforeDragOverDelegate != null) 
-                                    && ((System.Delegate)(tmp2.m_BeforeDragOverDelegate)).Equals(handler))) {
-                            this.m_aEventSinkHelpers.RemoveAt(tmp1);
-                            this.m_ConnectionPoint.Unadvise(tmp2.m_dwCookie);
-                            if ((tmp0 > 1)) {
+                        RefEvents_SinkHelper helper = ((RefEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_BeforeDragOverDelegate != null) 
+                                    && helper.m_BeforeDragOverDelegate.Equals(handler))) {
+                            this.m_aEventSinkHelpers.RemoveAt(index);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
+                            if ((count > 1)) {
                             }
                             else {
                                 if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
@@ -742,9 +723,9 @@ namespace RefEdit {
                             }
                             break;
                         }
-                        tmp1++;
+                        index++;
                     }
-                    while ((tmp1 < tmp0));
+                    while ((index < count));
                 }
             }
             finally {
@@ -769,8 +750,8 @@ namespace RefEdit {
             System.Threading.Monitor.Enter(this);
             try {
                 if ((this.m_ConnectionPoint != null)) {
-                    foreach (RefEvents_SinkHelper tmp0 in this.m_aEventSinkHelpers) {
-                        this.m_ConnectionPoint.Unadvise(tmp0.m_dwCookie);
+                    foreach (RefEvents_SinkHelper helper in this.m_aEventSinkHelpers) {
+                        this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                     }
                     if (Marshal.IsComObject(this.m_ConnectionPoint)) System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                     this.m_ConnectionPoint = null;
