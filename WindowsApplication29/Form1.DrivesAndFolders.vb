@@ -22,7 +22,7 @@ Partial Public Class Form1
         ' and free is subtracted from total, so the result is used space. For example, 500.00
         ' - 120.25 returns "379.75". Format and CDbl both use the current culture's decimal
         ' separator.
-        Return (CStr(CDbl(Format(CDbl(Total / 1073741824), "#0.00")) - CDbl(Format(CDbl(Libre / 1073741824), "#0.00"))))
+        Return (CStr(CDbl(Format(Total / 1073741824, "#0.00")) - CDbl(Format(Libre / 1073741824, "#0.00"))))
     End Function
 
     Private Function CLargeInt(ByRef Lo As Integer, ByRef Hi As Integer) As Double

@@ -425,12 +425,12 @@ Partial Public Class Form1
 
             If ListView7.SelectedItems.Count = 0 Then
 
-                MsgBox(lng(230) & CType(vbCr, String) & lng(231))
+                MsgBox(lng(230) & vbCr & lng(231))
 
                 Exit Sub
             End If
 
-            If MsgBox(lng(232) & CType(vbCr, String) & lng(233) & CType(vbCr, String) & lng(234), vbOKCancel) = MsgBoxResult.Cancel Then
+            If MsgBox(lng(232) & vbCr & lng(233) & vbCr & lng(234), vbOKCancel) = MsgBoxResult.Cancel Then
                 Exit Sub
             Else
 
@@ -458,12 +458,12 @@ Partial Public Class Form1
 
             If ListView8.SelectedItems.Count = 0 Then
 
-                MsgBox(lng(230) & CType(vbCr, String) & lng(231))
+                MsgBox(lng(230) & vbCr & lng(231))
 
                 Exit Sub
             End If
 
-            If MsgBox(lng(232) & CType(vbCr, String) & lng(233) & CType(vbCr, String) & lng(234), vbOKCancel) = MsgBoxResult.Cancel Then
+            If MsgBox(lng(232) & vbCr & lng(233) & vbCr & lng(234), vbOKCancel) = MsgBoxResult.Cancel Then
                 Exit Sub
             Else
 
