@@ -129,12 +129,11 @@ Partial Public Class Form1
                                             avert(f1.Name, ListView1.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    ' 128 is FileAttributes.Normal. Clearing the
-                                                    ' read-only and other flags lets Kill remove the
-                                                    ' file. Any exception is swallowed here, and the
+                                                    ' Clearing the read-only and other flags lets
+                                                    ' Kill remove the file. Any exception is swallowed here, and the
                                                     ' Exists check below decides whether the removal
                                                     ' failed.
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -151,7 +150,7 @@ Partial Public Class Form1
                                             End If
                                         Else
                                             Try
-                                                f1.Attributes = 128
+                                                f1.Attributes = IO.FileAttributes.Normal
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
                                             Catch et1z As Exception
@@ -174,7 +173,7 @@ Partial Public Class Form1
                                             avert2(f1.Name, ListView1.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -188,7 +187,7 @@ Partial Public Class Form1
                                             End If
                                         Else
                                             Try
-                                                f1.Attributes = 128
+                                                f1.Attributes = IO.FileAttributes.Normal
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
                                             Catch et1z As Exception
@@ -210,7 +209,7 @@ Partial Public Class Form1
                                             avert3(f1.Name, ListView1.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -225,7 +224,7 @@ Partial Public Class Form1
                                             End If
                                         Else
                                             Try
-                                                f1.Attributes = 128
+                                                f1.Attributes = IO.FileAttributes.Normal
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
                                             Catch et1z As Exception
@@ -254,7 +253,7 @@ Partial Public Class Form1
                                             avert(f1.Name, ListView19.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -268,7 +267,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -288,7 +287,7 @@ Partial Public Class Form1
                                             avert2(f1.Name, ListView19.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -302,7 +301,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -321,7 +320,7 @@ Partial Public Class Form1
                                             avert3(f1.Name, ListView19.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -334,7 +333,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -361,7 +360,7 @@ Partial Public Class Form1
                                             avert(f1.Name, ListView20.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -374,7 +373,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -394,7 +393,7 @@ Partial Public Class Form1
                                             avert2(f1.Name, ListView20.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -407,7 +406,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -426,7 +425,7 @@ Partial Public Class Form1
                                             avert3(f1.Name, ListView20.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -439,7 +438,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -466,7 +465,7 @@ Partial Public Class Form1
                                             avert(f1.Name, ListView21.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -480,7 +479,7 @@ Partial Public Class Form1
                                             End If
 
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -500,7 +499,7 @@ Partial Public Class Form1
                                             avert2(f1.Name, ListView21.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -513,7 +512,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException
@@ -532,7 +531,7 @@ Partial Public Class Form1
                                             avert3(f1.Name, ListView21.Items(j).SubItems(2).Text)
                                             If shdb1 = 1 Then
                                                 Try
-                                                    f1.Attributes = 128
+                                                    f1.Attributes = IO.FileAttributes.Normal
                                                     VB.Kill(f1.FullName)
                                                 Catch fnfz As System.IO.FileNotFoundException
                                                 Catch et1z As Exception
@@ -545,7 +544,7 @@ Partial Public Class Form1
                                             Else
                                             End If
                                         Else
-                                            f1.Attributes = 128
+                                            f1.Attributes = IO.FileAttributes.Normal
                                             Try
                                                 VB.Kill(f1.FullName)
                                             Catch fnfz As System.IO.FileNotFoundException

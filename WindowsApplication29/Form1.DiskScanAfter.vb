@@ -97,7 +97,7 @@ Partial Public Class Form1
                 Dim HFIND2 As Integer = FindFirstFile(rep, findData)
                 ' -1 is the invalid handle that FindFirstFile returns on failure. In that case the
                 ' directory adds nothing, but the queue still advances.
-                Dim bEnd2 As Boolean = HFIND2 <> -1
+                Dim bEnd2 As Boolean = HFIND2 <> INVALID_HANDLE_VALUE
                 stopit = True
                 Select Case quoi
                     Case 1

@@ -287,7 +287,7 @@ fin:
             Dim supspace As Form7
             Dim hfile As String
 
-            If MsgBox(lng(522) + vbCr + lng(523) + vbCr + lng(524), 1 + 0) = 1 Then
+            If MsgBox(lng(522) + vbCr + lng(523) + vbCr + lng(524), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                 supspace = New Form7
                 For Each hfile In envmod
                     supspace.ListBox5.Items.Add(hfile)
@@ -371,8 +371,7 @@ kj:
     Public Sub ControlPanels(ByVal Filename As String)
         ' Any failure to launch the file is ignored, and the caller gets no signal.
         On Error Resume Next 'if there is a problem, go to next line
-        Dim tmp As Double
-        tmp = Shell(Filename, vbNormalFocus)
+        Shell(Filename, vbNormalFocus)
     End Sub
     Private Sub folderracine()
 
@@ -389,7 +388,7 @@ kj:
                 ' 25. The array needs at least 26 slots.
                 racins(Asc(Mid(CType(CheckedListBox20.Items.Item(CheckedListBox20.SelectedIndex), String), 1, 1).ToLower) - 97) = FolderBrowserDialog2.SelectedPath.ToLower
             Else
-                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), 0 + 16, lng(212))
+                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), MsgBoxStyle.Critical, lng(212))
             End If
 
         End If
@@ -401,7 +400,7 @@ kj:
                 CheckedListBox21.Items(CheckedListBox21.SelectedIndex) = FolderBrowserDialog2.SelectedPath.ToLower
                 racdow(Asc(Mid(CType(CheckedListBox21.Items.Item(CheckedListBox21.SelectedIndex), String), 1, 1).ToLower) - 97) = FolderBrowserDialog2.SelectedPath.ToLower
             Else
-                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), 0 + 16, lng(212))
+                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), MsgBoxStyle.Critical, lng(212))
             End If
 
         End If
@@ -411,7 +410,7 @@ kj:
                 CheckedListBox22.Items(CheckedListBox22.SelectedIndex) = FolderBrowserDialog2.SelectedPath.ToLower
                 racsur(Asc(Mid(CType(CheckedListBox22.Items.Item(CheckedListBox22.SelectedIndex), String), 1, 1).ToLower) - 97) = FolderBrowserDialog2.SelectedPath.ToLower
             Else
-                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), 0 + 16, lng(212))
+                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), MsgBoxStyle.Critical, lng(212))
             End If
 
         End If
@@ -421,7 +420,7 @@ kj:
                 CheckedListBox23.Items(CheckedListBox23.SelectedIndex) = FolderBrowserDialog2.SelectedPath.ToLower
                 racdw(Asc(Mid(CType(CheckedListBox23.Items.Item(CheckedListBox23.SelectedIndex), String), 1, 1).ToLower) - 97) = FolderBrowserDialog2.SelectedPath.ToLower
             Else
-                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), 0 + 16, lng(212))
+                MsgBox(lng(208) + vbCr + lng(209) + vbCr + lng(210) + vbCr + lng(211), MsgBoxStyle.Critical, lng(212))
             End If
 
         End If

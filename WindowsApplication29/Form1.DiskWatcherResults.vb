@@ -33,13 +33,13 @@ Partial Public Class Form1
         ' Reopens the picker until it returns OK (1) or Cancel (2); any other result shows it
         ' again.
         Do : proginstall.ShowDialog()
-        Loop Until proginstall.DialogResult = 2 Or proginstall.DialogResult = 1
-        If proginstall.DialogResult = 2 Then
+        Loop Until proginstall.DialogResult = DialogResult.Cancel Or proginstall.DialogResult = DialogResult.OK
+        If proginstall.DialogResult = DialogResult.Cancel Then
             ' Marks the cancel before leaving, so the list keeps its previous contents.
             abando = True
             Exit Sub
         Else
-            If proginstall.DialogResult = 1 Then
+            If proginstall.DialogResult = DialogResult.OK Then
                 nominstall = proginstall.ListBox1.SelectedItem
             End If
         End If
@@ -115,12 +115,12 @@ Partial Public Class Form1
         sortim = 2
         genrim = 4
         proginstall = New Form2
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         Else
             ' Only an OK result replaces nominstall. Otherwise the installation chosen last time
             ' is loaded.
-            If proginstall.DialogResult = 1 Then nominstall = proginstall.ListBox1.SelectedItem
+            If proginstall.DialogResult = DialogResult.OK Then nominstall = proginstall.ListBox1.SelectedItem
             Dim filereg As String = Application.StartupPath & "\imginst\disk\" & nominstall
             Dim dif As New System.IO.FileInfo(filereg)
             If Not dif.Exists Then
@@ -188,10 +188,10 @@ Partial Public Class Form1
         sortim = 2
         genrim = 4
         proginstall = New Form2
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         Else
-            If proginstall.DialogResult = 1 Then nominstall = proginstall.ListBox1.SelectedItem
+            If proginstall.DialogResult = DialogResult.OK Then nominstall = proginstall.ListBox1.SelectedItem
             Dim filereg As String = Application.StartupPath & "\imginst\disk\" & nominstall
             Dim dif As New System.IO.FileInfo(filereg)
             If Not dif.Exists Then

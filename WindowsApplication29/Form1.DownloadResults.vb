@@ -226,10 +226,9 @@ Partial Public Class Form1
         ProgressBar2.Value = 0
         If todel = True Then
             Dim a As Object
-            ' Button style 1 is OK/Cancel. A result of 1 means OK, which lists every envmod entry
-            ' in Form7.
-            a = MsgBox(lng(522) & vbCr & lng(523) & vbCr & lng(524), 1)
-            If a = 1 Then
+            ' OK lists every envmod entry in Form7.
+            a = MsgBox(lng(522) & vbCr & lng(523) & vbCr & lng(524), MsgBoxStyle.OkCancel)
+            If a = MsgBoxResult.Ok Then
                 Dim ahm As New Form7
                 For Each item As String In envmod
                     Dim item2 As String
@@ -265,11 +264,11 @@ Partial Public Class Form1
 
         ' DialogResult 2 is Cancel and leaves without loading. 1 is OK and takes the selected
         ' snapshot name; with any other result, nominstall keeps its earlier value.
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
-        If proginstall.DialogResult = 1 Then
+        If proginstall.DialogResult = DialogResult.OK Then
             nominstall = proginstall.ListBox1.SelectedItem
         End If
 
@@ -388,11 +387,11 @@ Partial Public Class Form1
         Dim path3 As String = Application.StartupPath
         proginstall = New Form2
 
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
-        If proginstall.DialogResult = 1 Then
+        If proginstall.DialogResult = DialogResult.OK Then
 
             nominstall = proginstall.ListBox1.SelectedItem
         End If
@@ -528,7 +527,7 @@ Partial Public Class Form1
 
         ' proginstall holds the most recently created Form2. A Cancel result there leaves Button33
         ' disabled.
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
@@ -546,11 +545,11 @@ Partial Public Class Form1
 
         proginstall = New Form2
 
-        If proginstall.DialogResult = 2 Then
+        If proginstall.DialogResult = DialogResult.Cancel Then
             Exit Sub
         End If
 
-        If proginstall.DialogResult = 1 Then
+        If proginstall.DialogResult = DialogResult.OK Then
             nominstall = proginstall.ListBox1.SelectedItem
         End If
         RichTextBox7.Clear()

@@ -113,9 +113,9 @@ Partial Public Class Form1
                                     avert(mafile.Name, ListView20.Items(kk).SubItems(2).Text)
                                     If shdb1 = 1 Then
                                         Try
-                                            ' 128 is FileAttributes.Normal. It clears read-only
-                                            ' and similar flags that would make Kill fail.
-                                            mafile.Attributes = 128
+                                            ' Clearing read-only and similar flags keeps Kill
+                                            ' from failing.
+                                            mafile.Attributes = FileAttributes.Normal
                                             Kill(mafile.FullName)
                                         Catch exk As System.IO.FileNotFoundException
                                         Catch ex As Exception
@@ -132,7 +132,7 @@ Partial Public Class Form1
                                     End If
                                 Else
                                     Try
-                                        mafile.Attributes = 128
+                                        mafile.Attributes = FileAttributes.Normal
                                         Kill(mafile.FullName)
                                     Catch exk As System.IO.FileNotFoundException
                                     Catch ex As Exception
@@ -156,7 +156,7 @@ Partial Public Class Form1
                                     If shdb1 = 1 Then
                                         Try
 
-                                            mafile.Attributes = 128
+                                            mafile.Attributes = FileAttributes.Normal
                                             Kill(mafile.FullName)
                                         Catch exk As System.IO.FileNotFoundException
 
@@ -172,7 +172,7 @@ Partial Public Class Form1
                                 Else
                                     Try
 
-                                        mafile.Attributes = 128
+                                        mafile.Attributes = FileAttributes.Normal
                                         Kill(mafile.FullName)
                                     Catch exk As System.IO.FileNotFoundException
 
@@ -193,7 +193,7 @@ Partial Public Class Form1
                                     avert3(mafile.Name, ListView20.Items(kk).SubItems(2).Text)
                                     If shdb1 = 1 Then
                                         Try
-                                            mafile.Attributes = 128
+                                            mafile.Attributes = FileAttributes.Normal
                                             Kill(mafile.FullName)
                                         Catch exk As System.IO.FileNotFoundException
 
@@ -208,7 +208,7 @@ Partial Public Class Form1
                                     End If
                                 Else
                                     Try
-                                        mafile.Attributes = 128
+                                        mafile.Attributes = FileAttributes.Normal
                                         Kill(mafile.FullName)
                                     Catch exk As System.IO.FileNotFoundException
                                     Catch ex As Exception

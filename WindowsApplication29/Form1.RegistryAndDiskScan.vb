@@ -329,7 +329,7 @@ Partial Public Class Form1
                 Dim p2 As Integer = FindFirstFile(drv & "\*.*", fd)
 
                 'varfile existing
-                Dim trouve As Boolean = p2 <> -1
+                Dim trouve As Boolean = p2 <> INVALID_HANDLE_VALUE
                 r = True
                 Select Case quoi
                     Case 1
