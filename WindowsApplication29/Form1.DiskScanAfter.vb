@@ -133,11 +133,11 @@ Partial Public Class Form1
                         Next
                 End Select
                 If bEnd2 Then
-                    Select Case findData.dwFileAttributes
-                        ' Directories are recognised only by these exact attribute values. An
-                        ' entry whose value is not listed is written as a file and is not
+                    Select Case findData.dwFileAttributes And (FileAttributes.Directory Or FileAttributes.ReparsePoint)
+                        ' Directories are recognised by the directory attribute bit. An entry
+                        ' that is also a reparse point is written as a file and is not
                         ' descended into.
-                        Case 16, 17, 18, 19, 20, 21, 22, 48, 49, 52, 290, 2064, 2066, 2071, 8208
+                        Case FileAttributes.Directory
                             ' The first result is tested against "." and every later one against
                             ' "..". This keeps the self and parent entries out of the queue when
                             ' they arrive in that order.
@@ -166,8 +166,8 @@ Partial Public Class Form1
                 Do While bEnd2
                     bEnd2 = (FindNextFile(HFIND2, findData) <> 0)
                     If bEnd2 = True Then
-                        Select Case findData.dwFileAttributes
-                            Case 16, 17, 18, 19, 20, 21, 22, 48, 49, 52, 290, 2064, 2066, 2071, 8208
+                        Select Case findData.dwFileAttributes And (FileAttributes.Directory Or FileAttributes.ReparsePoint)
+                            Case FileAttributes.Directory
                                 If findData.cFileName <> ".." And findData.cFileName <> "" Then
                                     a.Add("dir  : " & donodename & "\" & findData.cFileName)
                                     If stopit = True Then
@@ -224,7 +224,9 @@ Partial Public Class Form1
                         Button31.Enabled = False
                         Button42.Enabled = True
                         Button41.Enabled = False
-                        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", 0)
+                        Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                            regKey.SetValue("State", 0)
+                        End Using
                         abort = True
                         ' The file is closed without the "Tend////" marker, and abort tells
                         ' Button13_Click to stop the run.
@@ -236,13 +238,15 @@ Partial Public Class Form1
             Loop While b <= a.Count
             ' The counters and the queue restart for each root, so the totals shown at the end
             ' cover only the last root.
-            b = 0
-            nbfile2 = 0
-            tsdir = 0
-            nbdir2 = 0
-            kkkk = 0
-            a.Clear()
-            a.Capacity = 1000
+            If truc < quoiaregarder Then
+                b = 0
+                nbfile2 = 0
+                tsdir = 0
+                nbdir2 = 0
+                kkkk = 0
+                a.Clear()
+                a.Capacity = 1000
+            End If
         Next
         ' Lines are separated by a carriage return only, and the file ends with this marker after
         ' all roots.
@@ -332,7 +336,9 @@ Partial Public Class Form1
                 ites = 0
                 ites2 = False
                 quoi = 0
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+                Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                    regKey.SetValue("State", quoi)
+                End Using
                 Button42.Enabled = True
                 Button41.Enabled = False
                 Button22.Enabled = True
@@ -362,7 +368,9 @@ Partial Public Class Form1
             ites = 0
             ites2 = False
             quoi = 0
-            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+            Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                regKey.SetValue("State", quoi)
+            End Using
             Button42.Enabled = True
             Button41.Enabled = False
             Button22.Enabled = True

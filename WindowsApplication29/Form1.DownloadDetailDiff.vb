@@ -404,7 +404,9 @@ suite2:
         Button42.Enabled = False
         ' The scan state is kept under HKCU\Software\VeldeVia\HD Observer. It is reset to 0 on
         ' abort.
-        CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+        Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            regKey.SetValue("State", quoi)
+        End Using
         If CheckedListBox27.GetItemChecked(1) Then pageded()
         If CheckedListBox24.GetItemChecked(1) Then progdemav()
         ProgressBar2.Value = 20
@@ -436,7 +438,9 @@ suite2:
             ites = 0
             ites2 = False
             quoi = 0
-            CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+            Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                regKey.SetValue("State", quoi)
+            End Using
             Button25.Enabled = False
             Button22.Enabled = True
             Button30.Enabled = True

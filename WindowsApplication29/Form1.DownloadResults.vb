@@ -79,7 +79,9 @@ Partial Public Class Form1
             ites2 = False
             quoi = 0
             ' The stored State is written back as 0 together with quoi.
-            Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+            Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                regKey.SetValue("State", quoi)
+            End Using
             Button25.Enabled = False
             Button22.Enabled = True
             Button30.Enabled = True
@@ -125,7 +127,9 @@ Partial Public Class Form1
         ites = 0
         ites2 = False
         quoi = 0
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+        Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            regKey.SetValue("State", quoi)
+        End Using
 
         Button25.Enabled = False
         Button22.Enabled = True

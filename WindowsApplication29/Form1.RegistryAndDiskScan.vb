@@ -177,7 +177,9 @@ Partial Public Class Form1
                 End If
                 ' A confirmed cancel resets the State value under the application's key in
                 ' HKEY_CURRENT_USER to 0.
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", 0)
+                Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                    regKey.SetValue("State", 0)
+                End Using
                 ites = 0
                 ites2 = False
                 quoi = 0
@@ -363,11 +365,11 @@ Partial Public Class Form1
 
                 'varfolder existing
                 If trouve Then
-                    Select Case fd.dwFileAttributes 'attributes
-                        ' Only these exact attribute values are treated as folders and queued. Any
-                        ' other value, including unlisted combinations, is written as a file line
-                        ' and is not descended into.
-                        Case 16, 17, 18, 19, 20, 21, 22, 48, 49, 52, 290, 2064, 2066, 2071, 8208
+                    Select Case fd.dwFileAttributes And (FileAttributes.Directory Or FileAttributes.ReparsePoint) 'attributes
+                        ' Folders are recognised by the directory attribute bit and queued. An entry
+                        ' that is also a reparse point is written as a file line and is not
+                        ' descended into.
+                        Case FileAttributes.Directory
                             ' The first result is compared with "." and later results with "..",
                             ' so each dot entry is filtered only at that position.
                             If fd.cFileName <> "." And fd.cFileName <> "" Then
@@ -399,8 +401,8 @@ Partial Public Class Form1
                 While trouve
                         trouve = FindNextFile(p2, fd) <> 0
                         If trouve Then
-                            Select Case fd.dwFileAttributes 'attributes 
-                                Case 16, 17, 18, 19, 20, 21, 22, 48, 49, 52, 290, 2064, 2066, 2071, 8208
+                            Select Case fd.dwFileAttributes And (FileAttributes.Directory Or FileAttributes.ReparsePoint) 'attributes
+                                Case FileAttributes.Directory
                                     If fd.cFileName <> ".." And fd.cFileName <> "" Then
                                         lespaths.Add("dir  : " & drv & "\" & fd.cFileName)
                                         If r Then
@@ -465,7 +467,9 @@ Partial Public Class Form1
                             Button31.Enabled = False
                             Button42.Enabled = True
                             Button41.Enabled = False
-                            Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", 0)
+                            Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                                regKey.SetValue("State", 0)
+                            End Using
                             abort = True
                             sw.Close()
                             responseannuler = 0
@@ -476,13 +480,15 @@ Partial Public Class Form1
                 Loop Until counder > lespaths.Count
                 ' The counters and queue restart for each drive, while all drives share one output
                 ' file.
-                counder = 0
-                counterpass = 0
-                counterdir = 0
-                counterdir2 = 0
-                max2 = 0
-                lespaths.Clear()
-                lespaths.Capacity = 1000
+                If m < max Then
+                    counder = 0
+                    counterpass = 0
+                    counterdir = 0
+                    counterdir2 = 0
+                    max2 = 0
+                    lespaths.Clear()
+                    lespaths.Capacity = 1000
+                End If
 
         Next
         ' "Tend////" closes the file as its end marker.

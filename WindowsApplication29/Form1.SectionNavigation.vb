@@ -473,8 +473,9 @@ Partial Public Class Form1
         Button31.Enabled = False
 
         Dim swforcleme5 As RegistryKey
-        swforcleme5 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+        swforcleme5 = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
         swforcleme5.SetValue("State", quoi)
+        swforcleme5.Close()
 
         If CheckedListBox27.GetItemChecked(0) = True Then Call pageded()
 
@@ -514,8 +515,9 @@ Partial Public Class Form1
                 ites = 0
                 ites2 = False
                 quoi = 0
-                swforcleme5 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+                swforcleme5 = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
                 swforcleme5.SetValue("State", quoi)
+                swforcleme5.Close()
                 Button42.Enabled = True
                 Button41.Enabled = False
                 Button22.Enabled = True

@@ -198,7 +198,9 @@ Partial Public Class Form1
         Button13.Enabled = False
         ' State 3 is written to the registry before any scan runs. It stays 3 until the after pass
         ' or an abort writes 0.
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+        Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            regKey.SetValue("State", quoi)
+        End Using
         If CheckedListBox27.GetItemChecked(2) Then pageded()
         If CheckedListBox24.GetItemChecked(2) Then progdemav()
         ProgressBar2.Value = 15
@@ -227,7 +229,9 @@ Partial Public Class Form1
             ites = 0
             ites2 = False
             quoi = 0
-            Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+            Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                regKey.SetValue("State", quoi)
+            End Using
             Button31.Enabled = False
             Button30.Enabled = True
             Button42.Enabled = True
@@ -278,7 +282,9 @@ Partial Public Class Form1
             ites = 0
             ites2 = False
             quoi = 0
-            Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+            Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                regKey.SetValue("State", quoi)
+            End Using
             Button31.Enabled = False
             Button30.Enabled = True
             Button42.Enabled = True
@@ -309,7 +315,9 @@ Partial Public Class Form1
         ites2 = False
         quoi = 0
         ' State goes back to 0 even when nominstall3 is the sentinel value.
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("State", quoi)
+        Using regKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            regKey.SetValue("State", quoi)
+        End Using
         Button31.Enabled = False
         Button30.Enabled = True
         Button42.Enabled = True
