@@ -338,6 +338,9 @@ Partial Public Class Form1
                 End If
 
             Loop Until mod1 = "Tend////"
+            instprop.Close()
+            mp.Close()
+            mq.Close()
             ProgressBar1.Value = 0
         Next ty
         Button26.Enabled = True
@@ -535,6 +538,8 @@ Partial Public Class Form1
                                         Me.RichTextBox1.AppendText(lg1(cga) & Chr(59))
                                     End If
                                 Next
+                                Me.RichTextBox1.AppendText(Chr(13))
+                                Me.RichTextBox2.AppendText(Chr(13))
                             Else
                                 RichTextBox1.SelectionColor = Color.Black
                                 RichTextBox2.SelectionColor = Color.Black
@@ -548,6 +553,9 @@ Partial Public Class Form1
                 End If
 
             Loop Until mod1 = "Tend////"
+            instprop.Close()
+            mp.Close()
+            mq.Close()
 
 
         Next ty
