@@ -272,6 +272,9 @@ Partial Public Class Form1
                     End If
                 Loop Until txad = "Befor" Or txad = "Tend////"
             Loop Until txad = "Tend////"
+            srbd.Close()
+            srad.Close()
+            srl.Close()
 
             ncl = ncl + 1
             If ncl > 4 Then Exit While
@@ -508,6 +511,9 @@ Partial Public Class Form1
                     End If
                 Loop Until txad = "Befor" Or txad = "Tend////"
             Loop Until txad = "Tend////"
+            srbd.Close()
+            srad.Close()
+            srl.Close()
 
             ncl = ncl + 1
             If ncl > 4 Then Exit While
