@@ -575,6 +575,8 @@ suit3:
             newstreamer = New System.IO.StreamReader(fichet)
             newstreamer2 = New System.IO.StreamReader(fichet)
             newstreamer3 = New System.IO.StreamReader(fichet)
+            xl = 0
+            jjj = 0
             ' Each file must end with a "Tend////" line; these loops have no other exit at the end
             ' of the stream.
             Do

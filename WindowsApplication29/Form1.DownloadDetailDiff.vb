@@ -260,6 +260,9 @@ Partial Public Class Form1
                     End If
                 Loop Until ligcb = "Befor" Or ligcb = "Tend////"
             Loop Until ligcb = "Tend////"
+            reader.Close()
+            reader2.Close()
+            reader3.Close()
 ' Empty files jump here to go on with the next hive.
 suite2:
         Next

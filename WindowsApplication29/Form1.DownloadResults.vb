@@ -597,8 +597,8 @@ Partial Public Class Form1
             Dim lecteur As StreamReader = New StreamReader(path5)
             Dim lecteur2 As StreamReader = New StreamReader(path5)
             Dim lecteur3 As StreamReader = New StreamReader(path5)
-            Dim compt As Integer
-            Dim i As Integer
+            Dim compt As Integer = 0
+            Dim i As Integer = 0
             Dim texte As String
             ' This first pass uses a third reader only to size the progress bar and to show the
             ' "New", "kBe" and "kAf" entries. Every loop here ends only on a "Tend////" line, so
@@ -687,6 +687,9 @@ Partial Public Class Form1
                 Loop Until (texte2 = "Befor" Or texte2 = "Tend////")
 
             Loop Until texte2 = "Tend////"
+            lecteur.Close()
+            lecteur2.Close()
+            lecteur3.Close()
             ProgressBar1.Value = 0
 suiv:
         Next

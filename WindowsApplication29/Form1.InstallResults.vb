@@ -266,7 +266,7 @@ Partial Public Class Form1
             Dim mq As StreamReader = New StreamReader(nomfin)
 
             Dim lig, ttt As String
-            Dim totlig As Integer
+            Dim totlig As Integer = 0
             ' The file must contain a Tend//// line, because this loop stops only there.
             Do
                 lig = mq.ReadLine
@@ -293,7 +293,7 @@ Partial Public Class Form1
             Loop Until lig = "Tend////"
 
             Dim pos, mod1, mod2 As String
-            Dim cpt, tlig As Integer
+            Dim cpt As Integer = 0, tlig As Integer
             ProgressBar1.Maximum = CInt(totlig / 2)
             Do
                 Do
@@ -391,7 +391,7 @@ Partial Public Class Form1
             Dim mq As StreamReader = New StreamReader(nomfin)
 
             Dim lig As String, ttt As Object
-            Dim totlig As Integer
+            Dim totlig As Integer = 0
             ' Button26 stays disabled until chargmod enables it again.
             Button26.Enabled = False
             Do
@@ -486,7 +486,7 @@ Partial Public Class Form1
             Loop Until lig = "Tend////"
 
             Dim pos, mod1, mod2 As String
-            Dim cpt, tlig As Integer
+            Dim cpt As Integer = 0, tlig As Integer
             ' As in chargmod, the maximum is half of the counted non key and non val lines.
             ProgressBar1.Maximum = CInt(totlig / 2)
             Dim lg1() As String

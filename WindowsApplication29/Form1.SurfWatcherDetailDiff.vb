@@ -81,6 +81,8 @@ Partial Public Class Form1
             srbd = New IO.StreamReader(st)
             srad = New IO.StreamReader(st)
             srl = New IO.StreamReader(st)
+            cpt = 0
+            cpt2 = 0
 
             Button27.Enabled = False
 
@@ -352,6 +354,8 @@ Partial Public Class Form1
             srbd = New IO.StreamReader(st)
             srad = New IO.StreamReader(st)
             srl = New IO.StreamReader(st)
+            cpt = 0
+            cpt2 = 0
 
             Button28.Enabled = False
 
