@@ -64,7 +64,7 @@ Partial Public Class Form1
                     If Mid(line, 1, 4) = "file" Then variable(2) = lng(174)
                     If Mid(line, 1, 4) = "dir " Then
                         variable(2) = lng(175)
-                    Else
+                    ElseIf Mid(line, 1, 4) <> "file" Then
                         variable(2) = "n/a"
                     End If
                     ' Tests the path as a file first, then as a folder. An existing folder is
@@ -140,7 +140,7 @@ Partial Public Class Form1
                     If Mid(line, 1, 4) = "file" Then variable(2) = "Fichier"
                     If Mid(line, 1, 4) = "dir " Then
                         variable(2) = "Dossier"
-                    Else
+                    ElseIf Mid(line, 1, 4) <> "file" Then
                         variable(2) = "n/a"
                     End If
                     Dim fichier2 As New System.IO.FileInfo(Mid(line, 8))
@@ -466,7 +466,7 @@ Partial Public Class Form1
                     If Mid(line, 1, 4) = "file" Then variable(2) = lng(174)
                     If Mid(line, 1, 4) = "dir " Then
                         variable(2) = lng(175)
-                    Else
+                    ElseIf Mid(line, 1, 4) <> "file" Then
                         variable(2) = "n/a"
                     End If
                     Dim fichier2 As New System.IO.FileInfo(Mid(line, 8))
