@@ -139,6 +139,9 @@ Partial Public Class Form1
                 Loop Until s2 = "Befor" Or s2 = "Tend////"
 
             Loop Until s2 = "Tend////"
+            mySR.Close()
+            mySR2.Close()
+            mysr3.Close()
 
             ProgressBar1.Value = 0
 
@@ -292,7 +295,7 @@ Partial Public Class Form1
                     If Mid(substr, 1, 4) = "file" Then tabinfo(2) = lng(174)
                     If Mid(substr, 1, 4) = "dir " Then
                         tabinfo(2) = lng(175)
-                    Else
+                    ElseIf Mid(substr, 1, 4) <> "file" Then
                         tabinfo(2) = "n/a"
                     End If
 
@@ -390,7 +393,7 @@ Partial Public Class Form1
                     If Mid(substr, 1, 4) = "file" Then tabinfo(2) = lng(174)
                     If Mid(substr, 1, 4) = "dir " Then
                         tabinfo(2) = lng(175)
-                    Else
+                    ElseIf Mid(substr, 1, 4) <> "file" Then
                         tabinfo(2) = "n/a"
                     End If
 
@@ -482,7 +485,7 @@ Partial Public Class Form1
                     If Mid(substr, 1, 4) = "file" Then tabinfo(2) = lng(174)
                     If Mid(substr, 1, 4) = "dir " Then
                         tabinfo(2) = lng(175)
-                    Else
+                    ElseIf Mid(substr, 1, 4) <> "file" Then
                         tabinfo(2) = "n/a"
                     End If
 
