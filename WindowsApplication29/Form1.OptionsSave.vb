@@ -30,7 +30,9 @@ Partial Public Class Form1
         Next
         ' CreateSubKey opens the key path and creates any missing level, so the first save also
         ' works when the key does not exist yet.
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt3ins", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt3ins", varia)
+        End Using
 
         For indxl = 0 To CheckedListBox20.Items.Count - 1
             indxp = CShort(indxl * 3)
@@ -40,7 +42,9 @@ Partial Public Class Form1
             varia2(indxp + 1) = CheckedListBox20.Items(indxl)
             varia2(indxp + 2) = CheckedListBox20.GetItemChecked(indxl)
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt3ins2", varia2)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt3ins2", varia2)
+        End Using
 
     End Sub
 
@@ -59,7 +63,9 @@ Partial Public Class Form1
 
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt4dw", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt4dw", varia)
+        End Using
 
 
         For indxl = 0 To CheckedListBox21.Items.Count - 1
@@ -70,7 +76,9 @@ Partial Public Class Form1
 
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt4dw2", varia2)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt4dw2", varia2)
+        End Using
 
     End Sub
 
@@ -86,7 +94,9 @@ Partial Public Class Form1
             varia(indxp + 1) = CStr(RecupIdHdd(CheckedListBox13.Items(indxl) & "\"))
             varia(indxp + 2) = CheckedListBox13.GetItemChecked(indxl)
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt5sf", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt5sf", varia)
+        End Using
 
         For indxl = 0 To CheckedListBox22.Items.Count - 1
             indxp = CShort(indxl * 3)
@@ -95,7 +105,9 @@ Partial Public Class Form1
             varia2(indxp + 2) = CheckedListBox22.GetItemChecked(indxl)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt5sf2", varia2)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt5sf2", varia2)
+        End Using
 
 
     End Sub
@@ -113,7 +125,9 @@ Partial Public Class Form1
             varia(indxp + 1) = CStr(RecupIdHdd(CheckedListBox14.Items(indxl) & "\"))
             varia(indxp + 2) = CheckedListBox14.GetItemChecked(indxl)
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt6dw", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt6dw", varia)
+        End Using
 
         For indxl = 0 To CheckedListBox23.Items.Count - 1
             indxp = CShort(indxl * 3)
@@ -122,7 +136,9 @@ Partial Public Class Form1
             varia2(indxp + 2) = CheckedListBox23.GetItemChecked(indxl)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt6dw2", varia2)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt6dw2", varia2)
+        End Using
 
     End Sub
 
@@ -135,7 +151,9 @@ Partial Public Class Form1
             varia(i) = ListBox3.Items(i)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt7", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt7", varia)
+        End Using
 
 
     End Sub
@@ -147,7 +165,9 @@ Partial Public Class Form1
             varia(i) = ListBox2.Items(i)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt8", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt8", varia)
+        End Using
 
 
     End Sub
@@ -160,7 +180,9 @@ Partial Public Class Form1
             varia(i) = ListBox1.Items(i)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt9", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt9", varia)
+        End Using
 
 
     End Sub
@@ -173,7 +195,9 @@ Partial Public Class Form1
             varia(i) = ListBox6.Items(i)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt10", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt10", varia)
+        End Using
 
 
     End Sub
@@ -203,7 +227,9 @@ Partial Public Class Form1
             varia(indxp + 4) = ListView1.Items.Item(indxl).Checked
             indxp = indxp + 5
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt11", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt11", varia)
+        End Using
 
 
     End Sub
@@ -232,7 +258,9 @@ Partial Public Class Form1
 
             indxp = indxp + 4
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt12", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt12", varia)
+        End Using
 
 
     End Sub
@@ -257,7 +285,9 @@ Partial Public Class Form1
             End If
             indxp = indxp + 4
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt13", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt13", varia)
+        End Using
 
 
     End Sub
@@ -283,7 +313,9 @@ Partial Public Class Form1
             End If
             indxp = indxp + 4
         Next
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt14", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt14", varia)
+        End Using
 
 
     End Sub
@@ -306,7 +338,9 @@ Partial Public Class Form1
             varia(indx + 15) = CheckedListBox6.GetItemChecked(indx)
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt16", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt16", varia)
+        End Using
 
 
     End Sub
@@ -324,7 +358,9 @@ Partial Public Class Form1
             If varia(i) = "" Then varia(i) = "-"
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt17", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt17", varia)
+        End Using
 
 
     End Sub
@@ -336,7 +372,9 @@ Partial Public Class Form1
             If varia(i) = "" Then varia(i) = "-"
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt18", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt18", varia)
+        End Using
 
 
     End Sub
@@ -348,7 +386,9 @@ Partial Public Class Form1
             If varia(i) = "" Then varia(i) = "-"
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt19", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt19", varia)
+        End Using
 
 
     End Sub
@@ -360,7 +400,9 @@ Partial Public Class Form1
             If varia(i) = "" Then varia(i) = "-"
         Next
 
-        Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").SetValue("Opt20", varia)
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            optKey.SetValue("Opt20", varia)
+        End Using
 
 
     End Sub
@@ -370,7 +412,9 @@ Partial Public Class Form1
         ' There is no Try here. A missing Opt1 leaves rsvd as Nothing, and a shorter array throws
         ' on indexing. Every slot is a string that VB converts to Integer or Boolean, so the 34
         ' positions must match the layout Opt1 was written with.
-        rsvd = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt1")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            rsvd = optKey.GetValue("Opt1")
+        End Using
         ' Slots 0 and 32 are combo indexes and slot 33 is a check box. An index outside a combo's
         ' item range throws.
         ComboBox2.SelectedIndex = rsvd(0)
@@ -416,7 +460,9 @@ Partial Public Class Form1
         Try
 
 
-            rsvd = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt2")
+            Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+                rsvd = optKey.GetValue("Opt2")
+            End Using
             ' Opt2 layout: five lists of four states at offsets 0, 4, 8, 12 and 16, then three
             ' states at 20, for 23 slots in total.
             For i = 0 To 3

@@ -100,6 +100,18 @@ Public Class OptionsTests
             End Sub)
         Assert.All({F.CheckBox10, F.CheckBox9, F.CheckBox8, F.CheckBox7, F.CheckBox19, F.CheckBox40, F.CheckBox38, F.CheckBox37, F.CheckBox36}, Sub(c) Assert.True(c.Checked))
         Assert.Equal({"Installation : 36 s", "Téléchargement : 36 s", "Surf : 36 s", "Disk Watcher : 36 s"}, {F.Label51.Text, F.Label68.Text, F.Label69.Text, F.Label82.Text})
+        ' sous une culture à virgule décimale, la même estimation
+        Sur(Sub()
+                Dim culture As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+                Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+                Try
+                    F.Button46.PerformClick()
+                    F.Button39.PerformClick()
+                Finally
+                    Thread.CurrentThread.CurrentCulture = culture
+                End Try
+            End Sub)
+        Assert.Equal("Installation : 36 s", F.Label51.Text)
         Sur(Sub() F.Button46.PerformClick())
         Assert.All({F.CheckBox10, F.CheckBox9, F.CheckBox8, F.CheckBox7, F.CheckBox19, F.CheckBox40}, Sub(c) Assert.False(c.Checked))
         Assert.Equal("Installation : 0 s", F.Label51.Text)
