@@ -21,7 +21,9 @@ Partial Public Class Form1
         ' The registry value replaces this array. CreateSubKey opens the key or creates it empty.
         ' A missing value yields Nothing, and the For Each below then throws, so the value must
         ' exist before loading.
-        bufopt3 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt3ins")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt3 = optKey.GetValue("Opt3ins")
+        End Using
         CheckedListBox20.Items.Clear()
         For s = 0 To CheckedListBox11.Items.Count - 1
             i = s * 3
@@ -49,7 +51,9 @@ Partial Public Class Form1
         ' "Opt3ins2" holds triples too: item key, display text, checked flag. Only drives added
         ' above can receive them.
         Dim bufopt3bis(CheckedListBox20.Items.Count - 1) As Object
-        bufopt3bis = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt3ins2")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt3bis = optKey.GetValue("Opt3ins2")
+        End Using
         For s = 0 To CheckedListBox20.Items.Count - 1
             i = s * 3
             For Each item As String In bufopt3bis
@@ -74,7 +78,9 @@ Partial Public Class Form1
         Dim s As Short
         Dim i As Short
         Dim bufopt4(CheckedListBox12.Items.Count - 1) As Object
-        bufopt4 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt4dw")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt4 = optKey.GetValue("Opt4dw")
+        End Using
         CheckedListBox21.Items.Clear()
         For s = 0 To CheckedListBox12.Items.Count - 1
             i = s * 3
@@ -93,7 +99,9 @@ Partial Public Class Form1
             Next
         Next
         Dim bufopt4bis(CheckedListBox21.Items.Count - 1) As Object
-        bufopt4bis = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt4dw2")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt4bis = optKey.GetValue("Opt4dw2")
+        End Using
         For s = 0 To CheckedListBox21.Items.Count - 1
             i = s * 3
             For Each item As String In bufopt4bis
@@ -115,7 +123,9 @@ Partial Public Class Form1
         Dim s As Short
         Dim i As Short
         Dim bufopt5(CheckedListBox13.Items.Count - 1) As Object
-        bufopt5 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt5sf")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt5 = optKey.GetValue("Opt5sf")
+        End Using
         CheckedListBox22.Items.Clear()
         For s = 0 To CheckedListBox13.Items.Count - 1
             i = s * 3
@@ -134,7 +144,9 @@ Partial Public Class Form1
             Next
         Next
         Dim bufopt5bis(CheckedListBox22.Items.Count - 1) As Object
-        bufopt5bis = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt5sf2")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt5bis = optKey.GetValue("Opt5sf2")
+        End Using
         For s = 0 To CheckedListBox22.Items.Count - 1
             i = s * 3
             For Each item As String In bufopt5bis
@@ -156,7 +168,9 @@ Partial Public Class Form1
         Dim s As Short
         Dim i As Short
         Dim bufopt6(CheckedListBox14.Items.Count - 1) As Object
-        bufopt6 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt6dw")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt6 = optKey.GetValue("Opt6dw")
+        End Using
         CheckedListBox23.Items.Clear()
         For s = 0 To CheckedListBox14.Items.Count - 1
             i = s * 3
@@ -175,7 +189,9 @@ Partial Public Class Form1
             Next
         Next
         Dim bufopt6bis(CheckedListBox23.Items.Count - 1) As Object
-        bufopt6bis = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt6dw2")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt6bis = optKey.GetValue("Opt6dw2")
+        End Using
         For s = 0 To CheckedListBox23.Items.Count - 1
             i = s * 3
             For Each item As String In bufopt6bis
@@ -195,7 +211,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub loadopt7()
         Dim bufopt7(ListBox3.Items.Count - 1) As Object
-        bufopt7 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt7")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt7 = optKey.GetValue("Opt7")
+        End Using
         ListBox3.Items.Clear()
         For Each item As String In bufopt7
             ListBox3.Items.Add(item)
@@ -203,7 +221,9 @@ Partial Public Class Form1
     End Sub
     Private Sub loadopt8()
         Dim bufopt8(ListBox2.Items.Count - 1) As Object
-        bufopt8 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt8")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt8 = optKey.GetValue("Opt8")
+        End Using
         ListBox2.Items.Clear()
         For Each item As String In bufopt8
             ListBox2.Items.Add(item)
@@ -211,7 +231,9 @@ Partial Public Class Form1
     End Sub
     Private Sub loadopt9()
         Dim bufopt9(ListBox1.Items.Count - 1) As Object
-        bufopt9 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt9")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt9 = optKey.GetValue("Opt9")
+        End Using
         ListBox1.Items.Clear()
         For Each item As String In bufopt9
             ListBox1.Items.Add(item)
@@ -219,7 +241,9 @@ Partial Public Class Form1
     End Sub
     Private Sub loadopt10()
         Dim bufopt10(ListBox6.Items.Count - 1) As Object
-        bufopt10 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt10")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt10 = optKey.GetValue("Opt10")
+        End Using
         ListBox6.Items.Clear()
         For Each item As String In bufopt10
             ListBox6.Items.Add(item)
@@ -233,7 +257,9 @@ Partial Public Class Form1
         Dim opt11 As String
         Dim bufopt11() As String
         Dim a As String
-        bufopt11 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt11")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt11 = optKey.GetValue("Opt11")
+        End Using
         ListView1.Items.Clear()
         Dim i As Integer
         Dim j As Integer
@@ -274,7 +300,9 @@ Partial Public Class Form1
     Private Sub loadopt12()
         Dim bufopt12() As String
         Dim a As String
-        bufopt12 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt12")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt12 = optKey.GetValue("Opt12")
+        End Using
         ListView19.Items.Clear()
         Dim i As Integer
         Dim j As Integer
@@ -304,7 +332,9 @@ Partial Public Class Form1
     Private Sub loadopt13()
         Dim bufopt13() As String
         Dim a As String
-        bufopt13 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt13")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt13 = optKey.GetValue("Opt13")
+        End Using
         ListView20.Items.Clear()
         Dim i As Integer
         Dim j As Integer
@@ -334,7 +364,9 @@ Partial Public Class Form1
     Private Sub loadopt14()
         Dim bufopt14() As String
         Dim a As String
-        bufopt14 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt14")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt14 = optKey.GetValue("Opt14")
+        End Using
         ListView21.Items.Clear()
         Dim i As Integer
         Dim j As Integer
@@ -368,7 +400,9 @@ Partial Public Class Form1
     Private Sub loadopt16()
         Dim bufopt16(19) As Object
         Dim i As Short
-        bufopt16 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt16")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt16 = optKey.GetValue("Opt16")
+        End Using
 
         For i = 0 To 4
             CheckedListBox2.SetItemChecked(i, bufopt16(i))
@@ -389,7 +423,9 @@ Partial Public Class Form1
     Private Sub loadopt17()
         Dim bufopt17(26) As String
         Dim i As Short
-        bufopt17 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt17")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt17 = optKey.GetValue("Opt17")
+        End Using
         For i = 0 To bufopt17.Length - 1
             ' Entries saved as "-" become empty strings, so positions in the array are kept.
             ' loadopt18 to loadopt20 do the same for racdow, racsur and racdw.
@@ -400,7 +436,9 @@ Partial Public Class Form1
     Private Sub loadopt18()
         Dim bufopt18(26) As String
         Dim i As Short
-        bufopt18 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt18")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt18 = optKey.GetValue("Opt18")
+        End Using
         For i = 0 To bufopt18.Length - 1
             If bufopt18(i) = "-" Then bufopt18(i) = ""
         Next
@@ -409,7 +447,9 @@ Partial Public Class Form1
     Private Sub loadopt19()
         Dim bufopt19(26) As String
         Dim i As Short
-        bufopt19 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt19")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt19 = optKey.GetValue("Opt19")
+        End Using
         For i = 0 To bufopt19.Length - 1
             If bufopt19(i) = "-" Then bufopt19(i) = ""
         Next
@@ -418,7 +458,9 @@ Partial Public Class Form1
     Private Sub loadopt20()
         Dim bufopt20(26) As String
         Dim i As Short
-        bufopt20 = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").GetValue("Opt20")
+        Using optKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            bufopt20 = optKey.GetValue("Opt20")
+        End Using
         For i = 0 To bufopt20.Length - 1
             If bufopt20(i) = "-" Then bufopt20(i) = ""
         Next
