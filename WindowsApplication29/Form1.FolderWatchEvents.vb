@@ -70,13 +70,11 @@ Partial Public Class Form1
         ' Items are added to ListBox5 before f.Length is read. If the file is already gone, Length
         ' throws, so the entry is logged but the labels and the size total are skipped.
         Try
-            ' In modes 2 and 3 each event adds two ListBox5 lines, so the count shown in Label2 is
-            ' twice the number of events.
             If quoi = 3 Or quoi = 2 Then ListBox5.Items.Add("s:" & GetURL)
             ListBox5.Items.Add("---- - " & chem)
             ' Size is shown as a fraction of a kilobyte, e.g. 1536 bytes gives 1.5 Ko.
             Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(187) & " : " & Now
-            Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
+            Label2.Text = lng(166) & " : " & CStr(compterfichiers())
             taillefich = taillefich + f.Length / 1024
             Label3.Text = lng(186) & " : " & taillefich
         Catch ex As Exception
@@ -275,7 +273,7 @@ Partial Public Class Form1
         If quoi = 2 Or quoi = 3 Then ListBox5.Items.Add("s:" & GetURL)
         ListBox5.Items.Add("---- - " & chem)
         Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(188) & " : " & Now
-        Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
+        Label2.Text = lng(166) & " : " & CStr(compterfichiers())
         taillefich = taillefich + f.Length / 1024
         Label3.Text = lng(186) & " : " & taillefich
         Label1.Update()
@@ -329,7 +327,7 @@ Partial Public Class Form1
         If quoi = 2 Or quoi = 3 Then ListBox5.Items.Add("s:" & GetURL)
         ListBox5.Items.Add("---- - " & chem)
         Label1.Text = chem & " - " & f.Length / 1024 & " Ko - " & lng(189) & " : " & Now
-        Label2.Text = lng(166) & " : " & CStr(ListBox5.Items.Count)
+        Label2.Text = lng(166) & " : " & CStr(compterfichiers())
         taillefich = taillefich + f.Length / 1024
         Label3.Text = lng(186) & " : " & taillefich
         Label1.Update()

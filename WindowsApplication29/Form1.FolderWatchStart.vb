@@ -381,12 +381,21 @@ Partial Public Class Form1
         If quoi = 2 Or quoi = 3 Then ListBox5.Items.Add("s:" & Module4.GetURL)
         ListBox5.Items.Add(e.FullPath & " - " & fich.Length / 1024 & " Ko - " & lng(185) & " : " & Now)
         Label1.Text = e.FullPath & " - " & fich.Length / 1024 & " Ko - " & lng(185) & " : " & Now
-        Label2.Text = "Fichiers : " & ListBox5.Items.Count
+        Label2.Text = "Fichiers : " & compterfichiers()
         taillefich = taillefich + fich.Length / 1024
         Label3.Text = lng(186) & " : " & taillefich
         Label1.Update()
         Label2.Update()
         Label3.Update()
     End Sub
+
+    Private Function compterfichiers() As Integer
+        Dim n As Integer = 0
+        For Each item As Object In ListBox5.Items
+            Dim ligne As String = CStr(item)
+            If Not (ligne.StartsWith("s:") And Not ligne.StartsWith("s:\")) Then n = n + 1
+        Next
+        Return n
+    End Function
 
 End Class

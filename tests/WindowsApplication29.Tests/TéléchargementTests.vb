@@ -45,6 +45,8 @@ Public Class TéléchargementTests
             File.WriteAllText(n, "x")
         Next
         Thread.Sleep(1500)
+        ' chaque fichier vient avec la ligne "s:" de son adresse, que le compte des fichiers laisse
+        Sur(Sub() Assert.Equal(lng(166) & " : " & f.ListBox5.Items.Count \ 2, f.Label2.Text))
         Nommer("session")
         Sur(Sub()
                 f.Button25.PerformClick()
