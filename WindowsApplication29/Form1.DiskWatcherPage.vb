@@ -33,8 +33,9 @@ Partial Public Class Form1
 
         ' The State value is set to 4 (quoi) while an observation runs; the stop handler writes 0
         ' back to the same key.
-        registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+        registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
         registre.SetValue("State", quoi)
+        registre.Close()
         ' Saves the current Internet Explorer start page as "pdd" so that pageded2 in the stop
         ' handler can compare it with the page after the installer ran.
         If CheckedListBox27.GetItemChecked(3) = True Then
@@ -87,8 +88,9 @@ Partial Public Class Form1
 
         ' State2 is written here only when True; the stop handler always writes it back as False.
         If ites2 = True Then
-            registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+            registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
             registre.SetValue("State2", ites2)
+            registre.Close()
         End If
 
         surveillerW()
@@ -176,8 +178,9 @@ fin:
         ProgressBar2.Value = 80
         Dim registre As RegistryKey
 
-        registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+        registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
         registre.SetValue("State", quoi)
+        registre.Close()
         Button42.Enabled = True
         Button41.Enabled = False
         Button30.Enabled = True
@@ -189,8 +192,9 @@ fin:
         Button25.Enabled = False
         If nominstall3 = "Exitsubonetwo" Then
             ites2 = False
-            registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+            registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
             registre.SetValue("State2", ites2)
+            registre.Close()
             ProgressBar1.Value = 0
             ProgressBar2.Value = 0
             GoTo fff
@@ -297,8 +301,9 @@ fin:
         End If
 
         ites2 = False
-        registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+        registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
         registre.SetValue("State2", ites2)
+        registre.Close()
 
         If CheckBox40.Checked = True Then
             MsgBox(lng(159))
@@ -318,8 +323,9 @@ jk:
         ' Only the current-user start page is read; the value is stored unchanged under "pdd".
         pagedemcu = Registry.CurrentUser.OpenSubKey("Software").OpenSubKey("Microsoft").OpenSubKey("Internet Explorer").OpenSubKey("Main").GetValue("Start Page")
         Dim registre As RegistryKey
-        registre = Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer")
+        registre = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
         registre.SetValue("pdd", pagedemcu)
+        registre.Close()
 
     End Sub
 
@@ -659,6 +665,9 @@ suit3:
                 Loop Until (primflc2 = "Befor" Or primflc2 = "Tend////")
             Loop Until primflc2 = "Tend////"
 suit6:
+            newstreamer.Close()
+            newstreamer2.Close()
+            newstreamer3.Close()
             ProgressBar1.Value = 0
         Next mq
 tre:
