@@ -61,13 +61,15 @@ Partial Public Class Form1
                         textbox1 = Mid(CheckedListBox23.Items(gah), 1, 2) & "\"
                     End If
             End Select
+            ' A folder that no longer exists is skipped, so the items after it are still watched.
+            If Not IO.Directory.Exists(textbox1) Then Continue For
             ' Every block runs the same steps in the same order: set the path, include subfolders,
             ' build the filter, attach handlers, and enable last. Enabling earlier would let
             ' events arrive before their handlers are attached.
             If gah = 0 Then
                 ' FileSystemWatcher requires Path to name an existing directory and throws if it
-                ' does not. Nothing here catches that, so the loop stops and the items after it
-                ' stay unwatched.
+                ' does not. Missing folders are skipped before any block runs, so the items after
+                ' one are still watched.
                 watchfolder.Path = textbox1
                 watchfolder.IncludeSubdirectories = True
                 ' This assigns rather than ORs, so the filter is rebuilt from DirectoryName alone
@@ -539,8 +541,8 @@ Partial Public Class Form1
             ' can be watched at once. Watching more would need both another watcher and another
             ' block.
             If gah = 25 Then
-                ' A path that does not exist throws here just as it would in the first block,
-                ' ending the method before this watcher is enabled.
+                ' A path that does not exist never reaches here, as in the first block, because
+                ' missing folders are skipped before any block runs.
                 watchfolder25.Path = textbox1
                 watchfolder25.IncludeSubdirectories = True
                 watchfolder25.NotifyFilter = IO.NotifyFilters.DirectoryName

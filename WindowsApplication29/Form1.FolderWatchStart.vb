@@ -50,6 +50,8 @@ Partial Public Class Form1
                         rep1 = Mid(CheckedListBox23.Items.Item(a), 1, 2) & "\"
                     End If
             End Select
+            ' A folder that no longer exists is skipped, so the items after it are still watched.
+            If Not IO.Directory.Exists(rep1) Then Continue For
             If a = 0 Then
                 watchfolder.Path = rep1
                 watchfolder.IncludeSubdirectories = True

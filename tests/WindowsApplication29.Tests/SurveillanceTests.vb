@@ -71,6 +71,25 @@ Public Class SurveillanceTests
         Return String.Join(" ", l.Select(Function(r) r(0) & ":" & r(2)).OrderBy(Function(s) s))
     End Function
 
+    ' un dossier de la liste disparu depuis n'empêche pas de surveiller ceux qui le suivent
+    <Fact>
+    Public Sub UnDossierDisparuNArrêtePasLaSurveillanceDesSuivants()
+        Dim d As String = Dossier("suivant")
+        Sur(Sub()
+                F.CheckedListBox23.Items.Insert(0, "c:\disparu")
+                F.CheckedListBox23.SetItemChecked(0, True)
+            End Sub)
+        Try
+            Lancer()
+            Thread.Sleep(300)
+            File.Create(d & "\a.txt").Close()
+            Assert.Equal("a.txt:Créé", Evénements(Lignes(1)))
+            Arrêter("suivant")
+        Finally
+            Sur(Sub() F.CheckedListBox23.Items.RemoveAt(0))
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SurveillerPuisArrêterListeLesQuatreÉvénementsEtLesEnregistre()
         Dim d As String = Dossier("surv")
