@@ -62,12 +62,11 @@ Partial Public Class Form1
         End Try
 
         Dim ch3 As FileAttributes = fil4.Attributes
-        ' This matches the whole attribute value, not the Directory bit alone, so only the listed
-        ' combinations are rejected. Any other value passes.
-        Select Case ch3
+        ' This matches the Directory bit alone, so any folder is rejected whatever its other
+        ' attributes.
+        Select Case (ch3 And FileAttributes.Directory)
 
-            Case FileAttributes.Directory, 17, 18, 19, 20, 21, 22, 48, 49, 52 _
-            , 290, 2064, 2066, 2071, 8208
+            Case FileAttributes.Directory
 
                 MsgBox(lng(256) + Chr(13) + lng(257) + Chr(13) + lng(258), MsgBoxStyle.Critical)
                 Return
@@ -81,9 +80,8 @@ Partial Public Class Form1
         Me.FolderBrowserDialog3.SelectedPath = Mid(Me.TreeView2.SelectedNode.FullPath, 1, Len(Me.TreeView2.SelectedNode.FullPath) - Len(Me.TreeView2.SelectedNode.Text))
         ' A Yes answer stores lng(243) as the first option, and No stores lng(244).
         If MsgBox(lng(536) + Chr(13) + lng(534), MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then pol1(0) = lng(243) Else pol1(0) = lng(244)
-        ' The dialog result is not checked. On cancel, SelectedPath keeps the parent path preset
-        ' above.
-        Me.FolderBrowserDialog3.ShowDialog()
+        ' On cancel the add is abandoned.
+        If Me.FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim s As String
         fls = False
 

@@ -36,11 +36,11 @@ Partial Public Class Form1
         Dim pl20 As Integer
         Dim o1 As Integer
 
-        ' The Select matches the whole attribute value exactly, not single flags, so an attribute
-        ' combination not listed falls through to Case Else.
+        ' The Select matches the Directory bit alone, so any folder is refused whatever its other
+        ' attributes.
         Dim patro = pat.Attributes
-        Select Case patro
-            Case 16, 17, 18, 19, 20, 21, 22, 48, 49, 52, 290, 2064, 2066, 2071, 8208
+        Select Case patro And FileAttributes.Directory
+            Case FileAttributes.Directory
                 MsgBox(lng(256) + vbCr + lng(257) + vbCr + lng(258), MsgBoxStyle.Critical)
             Case Else
                 ReDim paths(3)
@@ -53,9 +53,8 @@ Partial Public Class Form1
                 Else
                     paths(0) = lng(244)
                 End If
-                ' The dialog result is not checked, so on Cancel the preset folder from the line
-                ' above is what gets validated and stored.
-                FolderBrowserDialog3.ShowDialog()
+                ' On cancel the add is abandoned.
+                If FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Function
                 ch5 = False
                 Dim chkdrv As String
                 '-------------------------------------------------

@@ -26,7 +26,7 @@ Partial Public Class Form1
 				Exit Sub
 			End If
 			Me.FolderBrowserDialog3.SelectedPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop)
-			Me.FolderBrowserDialog3.ShowDialog()
+			If Me.FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
 			x2 = Me.FolderBrowserDialog3.SelectedPath
 			' A drive root comes back as "D:\". Trimming it to "D:" keeps the later path & "\"
 			' comparisons from building "D:\\".
@@ -117,7 +117,7 @@ Partial Public Class Form1
 				Exit Sub
 			End If
 			Me.FolderBrowserDialog3.SelectedPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop)
-			Me.FolderBrowserDialog3.ShowDialog()
+			If Me.FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
 			z1 = Me.FolderBrowserDialog3.SelectedPath
 			If Len(z1) = 3 And Mid(z1, 3, 1) = "\" Then
 				z1 = Mid(z1, 1, 2)
@@ -184,7 +184,7 @@ Partial Public Class Form1
 				Exit Sub
 			End If
 			Me.FolderBrowserDialog3.SelectedPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop)
-			Me.FolderBrowserDialog3.ShowDialog()
+			If Me.FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
 			x1 = Me.FolderBrowserDialog3.SelectedPath
 			If Len(x1) = 3 And Mid(x1, 3, 1) = "\" Then
 				x1 = Mid(x1, 1, 2)
@@ -251,7 +251,7 @@ Partial Public Class Form1
 				Exit Sub
 			End If
 			Me.FolderBrowserDialog3.SelectedPath = System.Environment.GetFolderPath(System.Environment.SpecialFolder.Desktop)
-			Me.FolderBrowserDialog3.ShowDialog()
+			If Me.FolderBrowserDialog3.ShowDialog() <> DialogResult.OK Then Exit Sub
 			z3 = Me.FolderBrowserDialog3.SelectedPath
 			If Len(z3) = 3 And Mid(z3, 3, 1) = "\" Then
 				z3 = Mid(z3, 1, 2)

@@ -473,9 +473,7 @@ suite2:
     End Sub
 
     Private Sub openrepcib()
-        ' The dialog result is not checked. On cancel, SelectedPath keeps its previous value and
-        ' is still written.
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Label28.Text = FolderBrowserDialog1.SelectedPath
         Try
             ' This writes the Download Directory value under Internet Explorer in HKCU. Label28 is

@@ -22,10 +22,10 @@ Public Class InterdictionsTests
     End Sub
 
     ' double-clic sur un fichier de TreeView2 (les dossiers s'ouvrent un à un) ; réponses : demander, dossier proposé, sous-répertoires
-    Private Shared Sub Interdire(ByVal chemin As String, ByVal demander As Boolean, ByVal sousRép As Boolean, Optional ByVal suite As Integer = 0)
+    Private Shared Sub Interdire(ByVal chemin As String, ByVal demander As Boolean, ByVal sousRép As Boolean, Optional ByVal suite As Integer = 0, Optional ByVal dossier As DialogResult = DialogResult.OK)
         Répondre("msg", Sub(m) m.DialogResult = If(demander, DialogResult.Yes, DialogResult.No))
-        Répondre("msg", Sub(m) m.DialogResult = DialogResult.OK)
-        Répondre("msg", Sub(m) m.DialogResult = If(sousRép, DialogResult.Yes, DialogResult.No))
+        Répondre("msg", Sub(m) m.DialogResult = dossier)
+        If dossier = DialogResult.OK Then Répondre("msg", Sub(m) m.DialogResult = If(sousRép, DialogResult.Yes, DialogResult.No))
         ' messages suivants (refus, absorption d'une règle imbriquée) : OK
         For i As Integer = 1 To suite
             RépondreMsg(True)
@@ -68,6 +68,9 @@ Public Class InterdictionsTests
         Assert.Equal({True, False, False, False}, {F.ListView1.Visible, F.ListView19.Visible, F.ListView20.Visible, F.ListView21.Visible})
         Interdire("c:\zqr\zqa.txt", True, False)
         Interdire("c:\zqr\sous\zqb.txt", False, False)
+        Assert.Equal({"zqa.txt|Demander|c:\zqr|Non", "zqb.txt|Détruire|c:\zqr\sous|Non"}, Règles())
+        ' le dialogue du dossier annulé, rien ne s'ajoute
+        Interdire("c:\zqr\zqb.txt", True, False, dossier:=DialogResult.Cancel)
         Assert.Equal({"zqa.txt|Demander|c:\zqr|Non", "zqb.txt|Détruire|c:\zqr\sous|Non"}, Règles())
         Choisir(0)
         Sur(Sub()
