@@ -101,15 +101,21 @@ Partial Public Class Form1
         ' CreateSubKey opens each key if it exists and creates it if not.
         If CheckBox2.Checked = True Then
             Dim registry As Microsoft.Win32.Registry
-            Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").SetValue("HD Observer", Application.ExecutablePath)
+            Using runKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                runKey.SetValue("HD Observer", Application.ExecutablePath)
+            End Using
         Else
             ' DeleteValue throws when the value is absent, so unchecking without an existing entry
             ' is ignored here.
             Try
                 Dim registry As Microsoft.Win32.Registry
-                Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").DeleteValue("HD Observer")
-            Catch erro As Exception
+                Using runKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                    runKey.DeleteValue("HD Observer")
+                End Using
+            Catch erro As ArgumentException
 
+            Catch erro As Exception
+                MsgBox(erro.Message)
             End Try
         End If
     End Sub
@@ -142,19 +148,27 @@ Partial Public Class Form1
                 Dim registry As Microsoft.Win32.Registry 'enlever checked state des autres 
                 ' ItemCheck fires before the new state is applied, so CheckedItems does not yet
                 ' hold the clicked item. That is why it is saved on its own below.
-                For Each it As ListViewItem In ListView7.CheckedItems
-                    Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv2").SetValue(it.Text, ListView7.Items.Item(ListView7.Items.IndexOf(it)).SubItems(1).Text)
-                Next
-                ' Its command line is kept from column 1 so it can be put back into Run later.
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv2").SetValue(ListView7.Items.Item(e.Index).Text, ListView7.Items.Item(e.Index).SubItems(1).Text)
+                Using savKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer\prgsv2")
+                    For Each it As ListViewItem In ListView7.CheckedItems
+                        savKey.SetValue(it.Text, ListView7.Items.Item(ListView7.Items.IndexOf(it)).SubItems(1).Text)
+                    Next
+                    ' Its command line is kept from column 1 so it can be put back into Run later.
+                    savKey.SetValue(ListView7.Items.Item(e.Index).Text, ListView7.Items.Item(e.Index).SubItems(1).Text)
+                End Using
                 ' This list works with the machine-wide Run key. Its remembered entries are kept
                 ' under prgsv2.
-                Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").DeleteValue(ListView7.Items.Item(e.Index).Text)
+                Using runKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                    runKey.DeleteValue(ListView7.Items.Item(e.Index).Text)
+                End Using
 
             Else
                 Dim registry As Microsoft.Win32.Registry
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv2").DeleteValue(ListView7.Items.Item(e.Index).Text)
-                Registry.LocalMachine.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").SetValue(ListView7.Items.Item(e.Index).Text, ListView7.Items.Item(e.Index).SubItems(1).Text)
+                Using savKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer\prgsv2")
+                    savKey.DeleteValue(ListView7.Items.Item(e.Index).Text)
+                End Using
+                Using runKey As RegistryKey = Registry.LocalMachine.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                    runKey.SetValue(ListView7.Items.Item(e.Index).Text, ListView7.Items.Item(e.Index).SubItems(1).Text)
+                End Using
 
             End If
 
@@ -171,18 +185,26 @@ Partial Public Class Form1
                 Dim registry As Microsoft.Win32.Registry 'enlever checked state des autres 
                 ' The clicked item is not in CheckedItems yet, so it is written separately after
                 ' the loop.
-                For Each it As ListViewItem In ListView8.CheckedItems
-                    Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv").SetValue(it.Text, ListView8.Items.Item(ListView8.Items.IndexOf(it)).SubItems(1).Text)
-                Next
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv").SetValue(ListView8.Items.Item(e.Index).Text, ListView8.Items.Item(e.Index).SubItems(1).Text)
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").DeleteValue(ListView8.Items.Item(e.Index).Text)
+                Using savKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer\prgsv")
+                    For Each it As ListViewItem In ListView8.CheckedItems
+                        savKey.SetValue(it.Text, ListView8.Items.Item(ListView8.Items.IndexOf(it)).SubItems(1).Text)
+                    Next
+                    savKey.SetValue(ListView8.Items.Item(e.Index).Text, ListView8.Items.Item(e.Index).SubItems(1).Text)
+                End Using
+                Using runKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                    runKey.DeleteValue(ListView8.Items.Item(e.Index).Text)
+                End Using
 
             Else
                 Dim registry As Microsoft.Win32.Registry
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("VeldeVia").CreateSubKey("HD Observer").CreateSubKey("prgsv").DeleteValue(ListView8.Items.Item(e.Index).Text)
+                Using savKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer\prgsv")
+                    savKey.DeleteValue(ListView8.Items.Item(e.Index).Text)
+                End Using
                 ' The Run value name is the item text and the command is column 1, as stored when
                 ' it was switched off.
-                Registry.CurrentUser.CreateSubKey("Software").CreateSubKey("Microsoft").CreateSubKey("Windows").CreateSubKey("CurrentVersion").CreateSubKey("Run").SetValue(ListView8.Items.Item(e.Index).Text, ListView8.Items.Item(e.Index).SubItems(1).Text)
+                Using runKey As RegistryKey = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+                    runKey.SetValue(ListView8.Items.Item(e.Index).Text, ListView8.Items.Item(e.Index).SubItems(1).Text)
+                End Using
 
             End If
 
