@@ -52,6 +52,7 @@ Partial Public Class Form1
         ' chosen encoding.
         File = New StreamReader(lngfile)
         lngtemp = File.ReadLine
+        File.Close()
         ' The first character of the first line picks the encoding for the full read. "0" means
         ' UTF-8, and anything else means UTF-7, including an empty first line, where Mid returns
         ' an empty string. The marker can be read with the default reader because "0" is the same
@@ -63,6 +64,7 @@ Partial Public Class Form1
         End If
         Dim SR As New StreamReader(lngfile, Fileopen)
         lngtemptext = SR.ReadToEnd()
+        SR.Close()
         Dim textString As String = lngtemptext
         ' New Char(0) declares an upper bound of 0, giving a one-element array that holds the
         ' separator.
