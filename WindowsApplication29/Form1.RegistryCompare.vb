@@ -393,7 +393,7 @@ septr:
                             If lg0 <> "" Then
                                 c0.Add(lg0)
                             End If
-                            If Mid(lg0, Len(lg0) - 1, 2) = "]}" Then 'repectif fin de mecsfx
+                            If Len(lg0) > 1 AndAlso Mid(lg0, Len(lg0) - 1, 2) = "]}" Then 'repectif fin de mecsfx
                                 Exit Do
                             End If
                             nbl0 = nbl0 + 1
@@ -428,7 +428,7 @@ septr:
                                     If lg00 <> "" Then
                                         c1.Add(lg00)
                                     End If
-                                    If Mid(lg00, Len(lg00) - 1, 2) = "]}" Then 'respectif fin de mecsfx 
+                                    If Len(lg00) > 1 AndAlso Mid(lg00, Len(lg00) - 1, 2) = "]}" Then 'respectif fin de mecsfx 
                                         Exit Do
                                     End If
                                     nbl1 = nbl1 + 1
@@ -438,19 +438,20 @@ septr:
                                 Loop
                                 Exit Do
                             End If
-                            If lg00 = "Tend////" Then
+                            If lg00 = "Tend////" Or lg00 Is Nothing Then
                                 Exit Do
                             End If
                         Loop
                         desort = False
-                        ' Blocks differ when any of the first c1.Count lines differ. Differences
+                        ' Blocks differ when their line counts or any of their lines differ. Differences
                         ' are written as the old block after "Befor" and the new one after
                         ' "After".
-                        For indx = 0 To c1.Count - 1
+                        For indx = 0 To Math.Min(c1.Count, c0.Count) - 1
                             If c1(indx) <> c0(indx) Then
                                 desort = True
                             End If
                         Next
+                        If c1.Count > 0 And c1.Count <> c0.Count Then desort = True
                         If desort = True Then
                             passe = True
                             Dim lgT0 As String
