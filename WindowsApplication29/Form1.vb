@@ -532,7 +532,7 @@ Partial Public Class Form1
     ''' buffer must be pre-filled to at least uReturnLength characters. A return of zero means
     ''' success, and any other value is an MCI error code.
     ''' </summary>
-    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Long, ByVal hwndCallback As Long) As Long
+    Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Integer, ByVal hwndCallback As Integer) As Integer
 
     Private sWindowDirectory As String
     Private sSystemDirectory As String

@@ -5,7 +5,7 @@
 #define MCIERR_INVALID_DEVICE_NAME 263
 #define MCIERR_MISSING_COMMAND_STRING 267
 
-long long mciSendStringA(const char *commande, char *retour, long long tailleretour, long long fenetre)
+unsigned int mciSendStringA(const char *commande, char *retour, unsigned int tailleretour, int fenetre)
 {
 	if (retour && tailleretour > 0) *retour = 0;
 	return commande && commande[strspn(commande, " ")] ? MCIERR_INVALID_DEVICE_NAME : MCIERR_MISSING_COMMAND_STRING;
