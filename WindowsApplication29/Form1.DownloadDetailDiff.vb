@@ -407,7 +407,7 @@ suite2:
         Button42.Enabled = False
         ' The scan state is kept under HKCU\Software\VeldeVia\HD Observer. It is reset to 0 on
         ' abort.
-        Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+        Using regKey As Microsoft.Win32.RegistryKey = CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
             regKey.SetValue("State", quoi)
         End Using
         If CheckedListBox27.GetItemChecked(1) Then pageded()
@@ -441,7 +441,7 @@ suite2:
             ites = 0
             ites2 = False
             quoi = 0
-            Using regKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
+            Using regKey As Microsoft.Win32.RegistryKey = CurrentUser.CreateSubKey("Software\VeldeVia\HD Observer")
                 regKey.SetValue("State", quoi)
             End Using
             Button25.Enabled = False

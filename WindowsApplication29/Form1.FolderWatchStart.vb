@@ -393,8 +393,7 @@ Partial Public Class Form1
 
     Private Function compterfichiers() As Integer
         Dim n As Integer = 0
-        For Each item As Object In ListBox5.Items
-            Dim ligne As String = CStr(item)
+        For Each ligne As String In ListBox5.Items
             If Not (ligne.StartsWith("s:") And Not ligne.StartsWith("s:\")) Then n = n + 1
         Next
         Return n

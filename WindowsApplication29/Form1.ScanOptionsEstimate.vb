@@ -353,12 +353,13 @@ Partial Public Class Form1
         wint5 = Format(wint6 / 60, "#0.00")
 
         bool2 = False
+        Dim separateur As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         ' This collects the digits after the decimal separator of the formatted value. They are
         ' hundredths and are turned into sixtieths below.
         For k = 1 To Len(wint2)
             z1 = Mid(wint2, k, 1)
             If bool2 Then z5 &= z1
-            If z1 = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then bool2 = True
+            If z1 = separateur Then bool2 = True
         Next
         ' For example, "50" gives 50 * 60 / 100 = 30, so 90 is shown as 1 and 30.
         z5 = CDbl(z5) * 60 / 100
@@ -366,7 +367,7 @@ Partial Public Class Form1
         For k = 1 To Len(wint3)
             z2 = Mid(wint3, k, 1)
             If bool2 Then z6 &= z2
-            If z2 = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then bool2 = True
+            If z2 = separateur Then bool2 = True
         Next
         z6 = CDbl(z6) * 60 / 100
 
@@ -374,7 +375,7 @@ Partial Public Class Form1
         For k = 1 To Len(wint4)
             z3 = Mid(wint4, k, 1)
             If bool2 Then z7 &= z3
-            If z3 = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then bool2 = True
+            If z3 = separateur Then bool2 = True
         Next
         z7 = CDbl(z7) * 60 / 100
 
@@ -382,7 +383,7 @@ Partial Public Class Form1
         For k = 1 To Len(wint5)
             z4 = Mid(wint5, k, 1)
             If bool2 Then z8 &= z4
-            If z4 = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then bool2 = True
+            If z4 = separateur Then bool2 = True
         Next
         z8 = CDbl(z8) * 60 / 100
 
