@@ -245,7 +245,7 @@ Partial Public Class Form1
         If ComboBox7.SelectedIndex = 1 Then
             RichTextBox7.Visible = True
             RichTextBox8.Visible = True
-            CheckedListBox4.Visible = True
+            CheckedListBox4.Visible = False
             ListView10.Visible = False
             ListView11.Visible = False
             ListView12.Visible = False

@@ -94,6 +94,13 @@ Public Class TéléchargementTests
         Assert.Equal({"c:\telech2\x.exe"}, Chemins(f.ListView10))
         Assert.Equal({"c:\autre\y.txt"}, Chemins(f.ListView11))
         Assert.Equal("http://vue.test/", f.ListView10.Items(0).SubItems(5).Text)
+        ' la vue des deux textes cache la liste cochée : les vider la laisse entière
+        Sur(Sub()
+                f.ComboBox7.SelectedIndex = 1
+                f.Button90.PerformClick()
+            End Sub)
+        Assert.Equal("", f.RichTextBox8.Text)
+        Assert.Equal(1, f.CheckedListBox4.Items.Count)
         ' on coche la clé et le fichier du dossier de téléchargement, puis Suppression (Form7)
         Sur(Sub()
                 f.ComboBox7.SelectedIndex = 2
