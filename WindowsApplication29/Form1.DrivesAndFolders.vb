@@ -276,10 +276,11 @@ Partial Public Class Form1
         Dim ck As Integer
         Dim cd As Integer
 
-        ' TreeView2 always shows every drive of the first job, checked or not.
+        ' TreeView2 always shows every drive of the first job, checked or not. A drive whose
+        ' root cannot be found (a disconnected network drive) keeps its node without children.
         For Each nom1 As String In CheckedListBox11.Items
             MesClesDestination(cd) = TreeView2.Nodes.Add(nom1)
-            AjouteDossiersFichiers(MesClesDestination(cd))
+            If Directory.Exists(nom1 & "\") Then AjouteDossiersFichiers(MesClesDestination(cd))
             cd = cd + 1
         Next
 
@@ -288,25 +289,25 @@ Partial Public Class Form1
                 ' TreeView1 shows only the drives checked in the visible job.
                 For Each nom As String In CheckedListBox11.CheckedItems
                     MesClesSources(ck) = TreeView1.Nodes.Add(nom)
-                    AjouteDossiersFichiers(MesClesSources(ck))
+                    If Directory.Exists(nom & "\") Then AjouteDossiersFichiers(MesClesSources(ck))
                     ck = ck + 1
                 Next
             Case 1
                 For Each nom As String In CheckedListBox12.CheckedItems
                     MesClesSources(ck) = TreeView1.Nodes.Add(nom)
-                    AjouteDossiersFichiers(MesClesSources(ck))
+                    If Directory.Exists(nom & "\") Then AjouteDossiersFichiers(MesClesSources(ck))
                     ck = ck + 1
                 Next
             Case 2
                 For Each nom As String In CheckedListBox13.CheckedItems
                     MesClesSources(ck) = TreeView1.Nodes.Add(nom)
-                    AjouteDossiersFichiers(MesClesSources(ck))
+                    If Directory.Exists(nom & "\") Then AjouteDossiersFichiers(MesClesSources(ck))
                     ck = ck + 1
                 Next
             Case 3
                 For Each nom As String In CheckedListBox14.CheckedItems
                     MesClesSources(ck) = TreeView1.Nodes.Add(nom)
-                    AjouteDossiersFichiers(MesClesSources(ck))
+                    If Directory.Exists(nom & "\") Then AjouteDossiersFichiers(MesClesSources(ck))
                     ck = ck + 1
                 Next
         End Select

@@ -50,7 +50,7 @@ Public Class MiseAJourTests
 
     ' un démarrage suivant du programme : une autre fenêtre principale, sur le fil du programme (un second fil
     ' d'interface fait planter Mono)
-    Private Shared Function Lancer() As Form1
+    Friend Shared Function Lancer() As Form1
         Dim g As Form1 = Nothing
         Sur(Sub()
                 g = New Form1

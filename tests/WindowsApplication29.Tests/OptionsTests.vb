@@ -172,6 +172,21 @@ Public Class OptionsTests
         Assert.Equal("c:", F.TreeView2.Nodes(0).Text)
     End Sub
 
+    ' un lecteur listé au démarrage puis déconnecté (son dossier ôté) : les arbres se refont, lui sans contenu
+    <Fact>
+    Public Sub UnLecteurDéconnectéNEmpêchePasDeRefaireLesArbres()
+        Démarrer()
+        Directory.CreateDirectory("z:/")
+        Dim g As Form1 = MiseAJourTests.Lancer()
+        Directory.Delete("z:/")
+        Try
+            g.Invoke(Sub() g.CheckedListBox11.SelectedIndex = 1)
+            g.Invoke(Sub() Assert.Equal({"c:", "z:"}, g.TreeView2.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text)))
+        Finally
+            g.Invoke(Sub() g.Button9.PerformClick())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LesFichiersDUnRépertoireExcluNeSontPasSurveillés()
         Démarrer()
