@@ -24,7 +24,10 @@ Partial Public Class Form1
             ' Mid is 1-based. A three-character value ending in a backslash, such as "D:\",
             ' becomes "D:". Any other length is kept as it is.
             If Len(sta) = 3 And Mid(sta, 3, 1) = "\" Then sta = Mid(sta, 1, 2)
-            For Each Selection As Integer In ListView1.SelectedIndices
+            ' The selected rows are taken before the first pass, and each row's index is read when its
+            ' turn comes, as a pass may remove rows. A removed row has index -1, and the Catch skips it.
+            For Each sel As ListViewItem In New ArrayList(ListView1.SelectedItems)
+                Dim Selection As Integer = sel.Index
                 Try
                     ' The selected row is set to lng(519) before the scan below. This keeps it
                     ' from matching its own text and prompting about itself. The order matters.
@@ -81,7 +84,8 @@ Partial Public Class Form1
             If ListView19.SelectedIndices.Count = 0 Then MsgBox(lng(526)) : Exit Sub
             Dim sta As String = lng(519)
             If Len(sta) = 3 And Mid(sta, 3, 1) = "\" Then sta = Mid(sta, 1, 2)
-            For Each Selection As Integer In ListView19.SelectedIndices
+            For Each sel As ListViewItem In New ArrayList(ListView19.SelectedItems)
+                Dim Selection As Integer = sel.Index
                 Try
                     ListView19.Items(Selection).SubItems(2).Text = lng(519)
                     ListView19.Items(Selection).SubItems(3).Text = lng(177)
@@ -125,7 +129,8 @@ Partial Public Class Form1
             If ListView20.SelectedIndices.Count = 0 Then MsgBox(lng(526)) : Exit Sub
             Dim sta As String = lng(519)
             If Len(sta) = 3 And Mid(sta, 3, 1) = "\" Then sta = Mid(sta, 1, 2)
-            For Each Selection As Integer In ListView20.SelectedIndices
+            For Each sel As ListViewItem In New ArrayList(ListView20.SelectedItems)
+                Dim Selection As Integer = sel.Index
                 Try
                     ListView20.Items(Selection).SubItems(2).Text = lng(519)
                     ListView20.Items(Selection).SubItems(3).Text = lng(177)
@@ -169,7 +174,8 @@ Partial Public Class Form1
             If ListView21.SelectedIndices.Count = 0 Then MsgBox(lng(526)) : Exit Sub
             Dim sta As String = lng(519)
             If Len(sta) = 3 And Mid(sta, 3, 1) = "\" Then sta = Mid(sta, 1, 2)
-            For Each Selection As Integer In ListView21.SelectedIndices
+            For Each sel As ListViewItem In New ArrayList(ListView21.SelectedItems)
+                Dim Selection As Integer = sel.Index
                 Try
                     ListView21.Items(Selection).SubItems(2).Text = lng(519)
                     ListView21.Items(Selection).SubItems(3).Text = lng(177)

@@ -34,7 +34,11 @@ Partial Public Class Form1
 				x2 = Mid(x2, 1, 2)
 			End If
 			Dim xx As Integer
-			For Each xx In ListView1.SelectedIndices
+			' The selected rows are taken before the first move. A pass may remove rows, so each
+			' row's index is read when its turn comes, and a row that an earlier pass removed is skipped.
+			For Each sel As ListViewItem In New ArrayList(ListView1.SelectedItems)
+				xx = sel.Index
+				If xx < 0 Then Continue For
 				Dim yyy As String
 				Dim yy As String
 				z2 = ListView1.Items.Item(xx).SubItems(3).Text
@@ -106,7 +110,7 @@ Partial Public Class Form1
 						End If
 					Next
 				Next aa
-			Next xx
+			Next sel
 		End If
 		' This is a separate If, not ElseIf. If more than one list is visible, each gets its own
 		' dialog and move.
@@ -123,7 +127,9 @@ Partial Public Class Form1
 				z1 = Mid(z1, 1, 2)
 			End If
 			Dim xx As Integer
-			For Each xx In ListView19.SelectedIndices
+			For Each sel As ListViewItem In New ArrayList(ListView19.SelectedItems)
+				xx = sel.Index
+				If xx < 0 Then Continue For
 				z2 = ListView19.Items.Item(xx).SubItems(3).Text
 				x1 = ListView19.Items.Item(xx).Text
 				' These are the same checks as for ListView1, with z1 as the target and x2 as the
@@ -175,7 +181,7 @@ Partial Public Class Form1
 						End If
 					Next
 				Next aa
-			Next xx
+			Next sel
 		End If
 		If ListView20.Visible = True Then
 			Me.ListView18.Items.Clear()
@@ -190,7 +196,9 @@ Partial Public Class Form1
 				x1 = Mid(x1, 1, 2)
 			End If
 			Dim xx As Integer
-			For Each xx In ListView20.SelectedIndices
+			For Each sel As ListViewItem In New ArrayList(ListView20.SelectedItems)
+				xx = sel.Index
+				If xx < 0 Then Continue For
 				Dim z4 As String
 				z2 = ListView20.Items.Item(xx).SubItems(3).Text
 				z3 = ListView20.Items.Item(xx).Text
@@ -242,7 +250,7 @@ Partial Public Class Form1
 						End If
 					Next
 				Next aa
-			Next xx
+			Next sel
 		End If
 		If ListView21.Visible = True Then
 			Me.ListView18.Items.Clear()
@@ -257,7 +265,9 @@ Partial Public Class Form1
 				z3 = Mid(z3, 1, 2)
 			End If
 			Dim xx As Integer
-			For Each xx In ListView21.SelectedIndices
+			For Each sel As ListViewItem In New ArrayList(ListView21.SelectedItems)
+				xx = sel.Index
+				If xx < 0 Then Continue For
 				Dim z6 As String
 				Dim z5 As String
 				z2 = ListView21.Items.Item(xx).SubItems(3).Text
@@ -310,7 +320,7 @@ Partial Public Class Form1
 						End If
 					Next
 				Next aa
-			Next xx
+			Next sel
 		End If
 	End Sub
 End Class

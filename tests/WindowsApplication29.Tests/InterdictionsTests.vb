@@ -96,6 +96,31 @@ Public Class InterdictionsTests
         Choisir(0, 1)
         Sur(Sub() F.Button120.PerformClick())
         Assert.Empty(Règles())
+        ' trois règles choisies vers c:\zqr : la première absorbe la ligne 1, choisie aussi, et la ligne 2 se déplace encore
+        Directory.CreateDirectory("c:\zqr\autre")
+        File.WriteAllText("c:\zqr\autre\zqa.txt", "x")
+        Interdire("c:\zqr\sous\zqa.txt", True, True)
+        Interdire("c:\zqr\autre\zqa.txt", True, False)
+        Interdire("c:\zqr\sous\zqb.txt", False, False)
+        Choisir(0, 1, 2)
+        Répondre("msg", Sub(m)
+                            F.FolderBrowserDialog3.SelectedPath = "c:\zqr"
+                            m.DialogResult = DialogResult.OK
+                        End Sub)
+        RépondreMsg(True)
+        RépondreMsg(True)
+        Sur(Sub() F.Button126.PerformClick())
+        Assert.Equal({"zqa.txt|Demander|c:\zqr|Oui", "zqb.txt|Détruire|c:\zqr|Non"}, Règles())
+        ' de même Button24 (partout) : la ligne 1 absorbée, la ligne 2 choisie change encore
+        Choisir(0, 1)
+        Sur(Sub() F.Button120.PerformClick())
+        Interdire("c:\zqr\sous\zqa.txt", True, False)
+        Interdire("c:\zqr\autre\zqa.txt", True, False)
+        Interdire("c:\zqr\sous\zqb.txt", False, False)
+        Choisir(0, 2)
+        RépondreMsg(True)
+        Sur(Sub() F.Button24.PerformClick())
+        Assert.Equal({"zqa.txt|Demander|Partout|Oui", "zqb.txt|Détruire|Partout|Oui"}, Règles())
     End Sub
 
     <Fact>
